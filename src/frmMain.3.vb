@@ -81,15 +81,15 @@ Partial Public Class frmMain
             ' ShowGroup, the Next and Back buttons, and the help lookup all branch on this name,
             ' so the first step must be recorded before any of them runs.
             currentGroup = grpLayout.Name
-            conn.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Application.StartupPath & "\Flyers.mdb;Persist Security Info=False"
+            conn.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Application.StartupPath & "/Flyers.mdb;Persist Security Info=False"
             grpLayout.Visible = True  'Display Group 1
             Me.propertyNames = New String() {"BackColor", "Size", "SizeMode", "TextAlign", "Text", "ForeColor", "Location", "Font", "Image", "ImageLocation", "Name", "AccessibleName"}
 
-            FillListBox(lstLayoutCategory, Application.StartupPath & "\Layouts\")
+            FillListBox(lstLayoutCategory, Application.StartupPath & "/Layouts/")
             ' Selecting index 0 throws if the Layouts folder gave no entries, and the Catch at the
             ' end of Load then reports it.
             lstLayoutCategory.SelectedIndex = 0
-            FillListView(lstLayoutCategory, lvLayouts, ilLayouts, Application.StartupPath & "\Layouts\", ".jpg")
+            FillListView(lstLayoutCategory, lvLayouts, ilLayouts, Application.StartupPath & "/Layouts/", ".jpg")
             lvLayouts.Items(0).Selected = True
             ' Making PicBorder a child of PicBackground puts it on top of the background, and sets
             ' its Top and Left relative to that picture rather than to the form.
@@ -177,7 +177,7 @@ Partial Public Class frmMain
     ''' Every call first hides all four groups and greys all four step labels. The branch for the
     ''' current step then shows exactly one group, highlights its label, records it in currentGroup
     ''' and sets the buttons. Going forward from Background builds the flyer background in
-    ''' CurrentFlyer\bg.bmp, and going back from Preview reloads that same file.
+    ''' CurrentFlyer/bg.bmp, and going back from Preview reloads that same file.
     ''' </summary>
     Private Sub ShowGroup(ByVal CurrGroup As String, ByVal GoToNextGroup As Boolean)
         '/////////////////////////////////////////////////
@@ -240,9 +240,9 @@ Partial Public Class frmMain
                     LayoutHeight = 100
                 End If
 
-                FillListBox(lstBackgroundCategory, Application.StartupPath & "\Backgrounds\")
+                FillListBox(lstBackgroundCategory, Application.StartupPath & "/Backgrounds/")
                 lstBackgroundCategory.SelectedIndex = 0
-                FillListBox(lstBorderCategory, Application.StartupPath & "\Borders\")
+                FillListBox(lstBorderCategory, Application.StartupPath & "/Borders/")
                 lstBorderCategory.SelectedIndex = 0
                 btnPrint.Enabled = False
                 btnSave.Enabled = False
@@ -281,9 +281,9 @@ Partial Public Class frmMain
                     ' file otherwise.
                     If lvBorders.SelectedItems.Count = 0 Then
                         If LayoutHeight = 99 Then
-                            mergedImage = MergeImages(Image.FromFile(Application.StartupPath & "\No Image(LS).gif"), Image.FromFile(lvBackgrounds.SelectedItems(0).ImageKey))
+                            mergedImage = MergeImages(Image.FromFile(Application.StartupPath & "/No Image(LS).gif"), Image.FromFile(lvBackgrounds.SelectedItems(0).ImageKey))
                         Else
-                            mergedImage = MergeImages(Image.FromFile(Application.StartupPath & "\No Image(P).gif"), Image.FromFile(lvBackgrounds.SelectedItems(0).ImageKey))
+                            mergedImage = MergeImages(Image.FromFile(Application.StartupPath & "/No Image(P).gif"), Image.FromFile(lvBackgrounds.SelectedItems(0).ImageKey))
                         End If
                     Else
 
@@ -304,8 +304,8 @@ Partial Public Class frmMain
                     ' The merged picture is written to disk and read back, so PicEnterData and the
                     ' Back path from Preview both use the bg.bmp file rather than the in-memory
                     ' image.
-                    mergedImage.Save(Application.StartupPath & "\CurrentFlyer\bg.bmp", Drawing.Imaging.ImageFormat.Bmp)
-                    PicEnterData.BackgroundImage = Image.FromFile(Application.StartupPath & "\CurrentFlyer\bg.bmp", True)
+                    mergedImage.Save(Application.StartupPath & "/CurrentFlyer/bg.bmp", Drawing.Imaging.ImageFormat.Bmp)
+                    PicEnterData.BackgroundImage = Image.FromFile(Application.StartupPath & "/CurrentFlyer/bg.bmp", True)
                     Cursor.Current = Cursors.WaitCursor
                     CreateDynamicControl("")
                     Cursor.Current = Cursors.Default
@@ -364,8 +364,8 @@ Partial Public Class frmMain
                         End If
                         ' Preview is the last built-in step. Next stays enabled only when the
                         ' Plugins folder exists and holds at least one file.
-                        If My.Computer.FileSystem.DirectoryExists(Application.StartupPath & "\Plugins") = True Then
-                            If My.Computer.FileSystem.GetFiles(Application.StartupPath & "\Plugins").Count > 0 Then
+                        If My.Computer.FileSystem.DirectoryExists(Application.StartupPath & "/Plugins") = True Then
+                            If My.Computer.FileSystem.GetFiles(Application.StartupPath & "/Plugins").Count > 0 Then
 
                             Else
                                 btnNext.Enabled = False
@@ -381,9 +381,9 @@ Partial Public Class frmMain
 
                         'User is Moving to the next plug-in library from the Preview Group
 
-                        If My.Computer.FileSystem.DirectoryExists(Application.StartupPath & "\Plugins") = True Then
-                            If My.Computer.FileSystem.GetFiles(Application.StartupPath & "\Plugins").Count > 0 Then
-                                System.Diagnostics.Process.Start(My.Computer.FileSystem.GetFiles(Application.StartupPath & "\Plugins").Item(0))
+                        If My.Computer.FileSystem.DirectoryExists(Application.StartupPath & "/Plugins") = True Then
+                            If My.Computer.FileSystem.GetFiles(Application.StartupPath & "/Plugins").Count > 0 Then
+                                System.Diagnostics.Process.Start(My.Computer.FileSystem.GetFiles(Application.StartupPath & "/Plugins").Item(0))
 
                             End If
                         End If
@@ -420,7 +420,7 @@ Partial Public Class frmMain
 
                 End If
                 PicEnterData.BackgroundImage = Nothing
-                PicEnterData.BackgroundImage = Image.FromFile(Application.StartupPath & "\CurrentFlyer\bg.bmp", True)
+                PicEnterData.BackgroundImage = Image.FromFile(Application.StartupPath & "/CurrentFlyer/bg.bmp", True)
                 btnPrint.Enabled = False
                 btnSave.Enabled = True
                 btnEmail.Enabled = False

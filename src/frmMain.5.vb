@@ -2,7 +2,6 @@ Option Explicit On
 
 Imports ObjectWrapperLib
 Imports System.Windows.Forms
-Imports System.Reflection.Emit
 Imports CrystalDecisions.CrystalReports.Engine
 Imports CrystalDecisions.ReportSource
 Imports CrystalDecisions.Shared
@@ -31,7 +30,7 @@ Partial Public Class frmMain
         Dim objImagePath As String
 
         ' The database file is expected in the application's startup folder.
-        conn.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Application.StartupPath & "\Flyers.mdb;Persist Security Info=False"
+        conn.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Application.StartupPath & "/Flyers.mdb;Persist Security Info=False"
         If conn.State = ConnectionState.Closed Then conn.Open()
         strCommand = "select * from tblLayoutObjects" & _
                      " where LayoutPath=?" & _
@@ -51,9 +50,9 @@ Partial Public Class frmMain
             If lvr("ObjImagePath") Is DBNull.Value Then
                 objImagePath = ""
             Else
-                ' Paths stored under \Pictures\ are relative to the startup folder and get it
+                ' Paths stored under /Pictures/ are relative to the startup folder and get it
                 ' prepended. Any other stored path is used exactly as stored.
-                If lvr("ObjImagePath").ToString.StartsWith("\Pictures\") Then
+                If lvr("ObjImagePath").ToString.StartsWith("/Pictures/") Then
                     objImagePath = Application.StartupPath & lvr("ObjImagePath")
                 Else
                     objImagePath = lvr("ObjImagePath")
@@ -244,12 +243,12 @@ Partial Public Class frmMain
                     ' A picture with no path, or with a path whose file is missing, shows
                     ' Blank.jpg from the startup folder instead.
                     If ObjImagePath = "" Then
-                        objPicture.ImageLocation = Application.StartupPath & "\Blank.jpg"
-                        objPicture.Image = Image.FromFile(Application.StartupPath & "\Blank.jpg")
+                        objPicture.ImageLocation = Application.StartupPath & "/Blank.jpg"
+                        objPicture.Image = Image.FromFile(Application.StartupPath & "/Blank.jpg")
                         pSelectedImage = objPicture.Image
                     Else
                         If Not My.Computer.FileSystem.FileExists(ObjImagePath) Then
-                            ObjImagePath = Application.StartupPath & "\Blank.jpg"
+                            ObjImagePath = Application.StartupPath & "/Blank.jpg"
                         End If
                         ObjImagePath = ObjImagePath.Replace("'", "''")
                         objPicture.ImageLocation = ObjImagePath
@@ -332,18 +331,18 @@ Partial Public Class frmMain
                 If MsgBox("Select Portrait Custom Image for better quality with Diemensions" & vbCrLf & "Height=792 and Width=612 and Resolution=96" & vbCrLf & " Do You want to continue with this image?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                     imglst.Images.Add(OpenFileDialog1.FileName, TImage)
                     lv.Items.Add(My.Computer.FileSystem.GetFileInfo(OpenFileDialog1.FileName).Name, OpenFileDialog1.FileName)
-                    My.Computer.FileSystem.CopyFile(OpenFileDialog1.FileName, Application.StartupPath & "\" & folderpath & "\" & My.Computer.FileSystem.GetFileInfo(OpenFileDialog1.FileName).Name, True)
+                    My.Computer.FileSystem.CopyFile(OpenFileDialog1.FileName, Application.StartupPath & "/" & folderpath & "/" & My.Computer.FileSystem.GetFileInfo(OpenFileDialog1.FileName).Name, True)
                 End If
             ElseIf Me.LayoutHeight = 99 And TImage.Height <> 612 And TImage.Width <> 792 Then
                 If MsgBox("Select Landscape Custom Image for better quality with Diemensions" & vbCrLf & "Height=612 and Width=792 and Resolution=96" & vbCrLf & " Do You want to continue with this image?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                     imglst.Images.Add(OpenFileDialog1.FileName, TImage)
                     lv.Items.Add(My.Computer.FileSystem.GetFileInfo(OpenFileDialog1.FileName).Name, OpenFileDialog1.FileName)
-                    My.Computer.FileSystem.CopyFile(OpenFileDialog1.FileName, Application.StartupPath & "\" & folderpath & "\" & My.Computer.FileSystem.GetFileInfo(OpenFileDialog1.FileName).Name, True)
+                    My.Computer.FileSystem.CopyFile(OpenFileDialog1.FileName, Application.StartupPath & "/" & folderpath & "/" & My.Computer.FileSystem.GetFileInfo(OpenFileDialog1.FileName).Name, True)
                 End If
             Else
                 imglst.Images.Add(OpenFileDialog1.FileName, TImage)
                 lv.Items.Add(My.Computer.FileSystem.GetFileInfo(OpenFileDialog1.FileName).Name, OpenFileDialog1.FileName)
-                My.Computer.FileSystem.CopyFile(OpenFileDialog1.FileName, Application.StartupPath & "\" & folderpath & "\" & My.Computer.FileSystem.GetFileInfo(OpenFileDialog1.FileName).Name, True)
+                My.Computer.FileSystem.CopyFile(OpenFileDialog1.FileName, Application.StartupPath & "/" & folderpath & "/" & My.Computer.FileSystem.GetFileInfo(OpenFileDialog1.FileName).Name, True)
             End If
         End If
 

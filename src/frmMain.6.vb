@@ -167,7 +167,7 @@ Partial Public Class frmMain
                 ' Clearing FileName makes it stay empty when the dialog is cancelled, which the
                 ' check below relies on.
                 OpenFileDialog1.FileName = ""
-                OpenFileDialog1.InitialDirectory = Application.StartupPath & "\Pictures"
+                OpenFileDialog1.InitialDirectory = Application.StartupPath & "/Pictures"
                 OpenFileDialog1.ShowDialog()
                 If OpenFileDialog1.FileName <> "" Then
                     tempCtl.Image = Image.FromFile(OpenFileDialog1.FileName)
@@ -376,7 +376,7 @@ Partial Public Class frmMain
                 Path = lvLayouts.SelectedItems(0).ImageKey.Remove(0, Application.StartupPath.Length)
             End If
             If conn.State = ConnectionState.Open Then conn.Close()
-            conn.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Application.StartupPath & "\Flyers.mdb;" & _
+            conn.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Application.StartupPath & "/Flyers.mdb;" & _
             "Persist Security Info=False"
             If conn.State = ConnectionState.Closed Then conn.Open()
             Using conn
@@ -392,8 +392,8 @@ Partial Public Class frmMain
                             sequenceNo = CType(ctlClick.AccessibleDescription, Long)
                             ImagePath = imgImage.ImageLocation
                             ' Saves images under the application folder as relative paths, so
-                            ' C:\App\Pictures\a.jpg is stored as \Pictures\a.jpg when the startup
-                            ' path is C:\App.
+                            ' /App/Pictures/a.jpg is stored as /Pictures/a.jpg when the startup
+                            ' path is /App.
                             If ImagePath.StartsWith(Application.StartupPath) Then ImagePath = ImagePath.Remove(0, Application.StartupPath.Length)
                             ' Converting the enum to a String stores its numeric value, not its
                             ' name.
@@ -470,12 +470,12 @@ Partial Public Class frmMain
                     ' ".gif", ".bmp" and ".tiff" produce output.
                     Dim ext As String = My.Computer.FileSystem.GetFileInfo(SaveFileDialog1.FileName).Extension
                     If ext = ".pdf" Then
-                        ' The PDF comes from CurrentFlyer\Flyer.bmp, not from m_OrigImage: the
+                        ' The PDF comes from CurrentFlyer/Flyer.bmp, not from m_OrigImage: the
                         ' bitmap goes into a one-row dataset that the Crystal report binds to.
                         Dim repImageDataSet As dsImageReport = New dsImageReport
                         Dim imageRow As dsImageReport.ImageRow = repImageDataSet.Image.NewImageRow
-                        imageRow.Name = My.Computer.FileSystem.GetFileInfo(Application.StartupPath & "\CurrentFlyer\Flyer.bmp").Name
-                        imageRow.Photo = GetImageData(Application.StartupPath & "\CurrentFlyer\Flyer.bmp")
+                        imageRow.Name = My.Computer.FileSystem.GetFileInfo(Application.StartupPath & "/CurrentFlyer/Flyer.bmp").Name
+                        imageRow.Photo = GetImageData(Application.StartupPath & "/CurrentFlyer/Flyer.bmp")
                         repImageDataSet.Image.Rows.Add(imageRow)
                         If LayoutHeight = 100 Then
                             Dim rptPortrait As rptPortrait = New rptPortrait

@@ -255,7 +255,7 @@ Partial Public Class frmMain
         m_OrigImage = Me.PicEnterData.BackgroundImage
         PicBackImage.SizeMode = PictureBoxSizeMode.AutoSize
         MergePicOnBgImage()
-        PicBackImage.Image = Image.FromFile(Application.StartupPath & "\CurrentFlyer\bg1.bmp")
+        PicBackImage.Image = Image.FromFile(Application.StartupPath & "/CurrentFlyer/bg1.bmp")
 
         Dim i As Integer
         Dim ctrl As Control
@@ -470,7 +470,7 @@ Partial Public Class frmMain
 
         ' Both outputs go to the CurrentFlyer folder beside the executable, overwriting any
         ' earlier flyer.
-        m_OrigImage.Save(Application.StartupPath & "\CurrentFlyer\Flyer.bmp", Imaging.ImageFormat.Bmp)
+        m_OrigImage.Save(Application.StartupPath & "/CurrentFlyer/Flyer.bmp", Imaging.ImageFormat.Bmp)
 
         Dim jgpEncoder As ImageCodecInfo = GetEncoderInfo("image/jpeg")
 
@@ -488,7 +488,7 @@ Partial Public Class frmMain
         ' There is a single parameter, JPEG quality, set to its maximum of 100.
         myEncoderParameters.Param(0) = myEncoderParameter
 
-        m_OrigImage.Save(Application.StartupPath & "\CurrentFlyer\Flyer.jpg", jgpEncoder, myEncoderParameters)
+        m_OrigImage.Save(Application.StartupPath & "/CurrentFlyer/Flyer.jpg", jgpEncoder, myEncoderParameters)
 
         lvLayouts.BackColor = Color.WhiteSmoke
 

@@ -12,7 +12,7 @@ Imports System.IO
 ''' </summary>
 Public Class frmSaveLayout
     ''' <summary>
-    ''' Relative layout path handed back to frmMain, such as "\Layouts\Sale\Spring.jpg" for folder
+    ''' Relative layout path handed back to frmMain, such as "/Layouts/Sale/Spring.jpg" for folder
     ''' Sale and name Spring. Nothing means the user declined to overwrite.
     ''' </summary>
     Dim strLPath As String
@@ -36,10 +36,10 @@ Public Class frmSaveLayout
 
         ' The existence test needs the absolute path, while the value stored and passed on stays
         ' relative to Application.StartupPath.
-        If My.Computer.FileSystem.FileExists(Application.StartupPath + "\Layouts\" + lstTemplates.Text + "\" + txtTemplateName.Text + ".jpg") Then
+        If My.Computer.FileSystem.FileExists(Application.StartupPath + "/Layouts/" + lstTemplates.Text + "/" + txtTemplateName.Text + ".jpg") Then
             If MsgBox("Template with this name Already Exist." & vbCrLf & "Do you want to Overwrite?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
 
-                strLPath = "\Layouts\" + lstTemplates.Text + "\" + txtTemplateName.Text + ".jpg"
+                strLPath = "/Layouts/" + lstTemplates.Text + "/" + txtTemplateName.Text + ".jpg"
                 ' Old layout-object rows are keyed by the same relative path, so they are removed
                 ' before the new layout reuses it.
                 DeleteExisting(strLPath)
@@ -48,7 +48,7 @@ Public Class frmSaveLayout
                 strLPath = Nothing
             End If
         Else
-            strLPath = "\Layouts\" + lstTemplates.Text + "\" + txtTemplateName.Text + ".jpg"
+            strLPath = "/Layouts/" + lstTemplates.Text + "/" + txtTemplateName.Text + ".jpg"
         End If
         ' frmMain reads the path from its layoutpath field, which is assigned after Close returns.
         Me.Close()
@@ -68,7 +68,7 @@ Public Class frmSaveLayout
     Private Sub DeleteExisting(ByVal strLayoutPath As String)
         Dim OleDbdeleteConn As New System.Data.OleDb.OleDbConnection
         If OleDbdeleteConn.State = ConnectionState.Open Then OleDbdeleteConn.Close()
-        OleDbdeleteConn.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & System.Windows.Forms.Application.StartupPath & "\Flyers.mdb;Persist Security Info=False"
+        OleDbdeleteConn.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & System.Windows.Forms.Application.StartupPath & "/Flyers.mdb;Persist Security Info=False"
 
         If OleDbdeleteConn.State = ConnectionState.Closed Then OleDbdeleteConn.Open()
         Using OleDbdeleteConn
@@ -95,7 +95,7 @@ Public Class frmSaveLayout
 
 
     Private Sub frmSaveLayout_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        FillListBox(lstTemplates, Application.StartupPath + "\Layouts\")
+        FillListBox(lstTemplates, Application.StartupPath + "/Layouts/")
         ' The three bracketed entries are not folders, so the first folder is chosen. Any other
         ' category name is matched to a folder of the same name.
         If frmMain.lstLayoutCategory.SelectedItem.ToString = "< Show All >" Or frmMain.lstLayoutCategory.SelectedItem.ToString = "< LandScape >" Or frmMain.lstLayoutCategory.SelectedItem.ToString = "< Portrait >" Then

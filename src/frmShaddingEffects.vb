@@ -107,14 +107,14 @@ Public Class frmShaddingEffects
         grShadPaint.FillRectangle(brShadBrush, 0, 0, imgShad.Width, imgShad.Height)
         grShadPaint.Save()
         Try
-            ' The target path is <startup>\Pictures\ShadesAndBorders\<owner>_Shade<count>.bmp,
+            ' The target path is <startup>/Pictures/ShadesAndBorders/<owner>_Shade<count>.bmp,
             ' e.g. pic1_Shade3.bmp, and an existing file of that name is deleted first. A failure
             ' is only shown in a message box, and the shade is still pointed at that path
             ' afterwards.
-            If My.Computer.FileSystem.FileExists(Application.StartupPath & "\Pictures\ShadesAndBorders\" & frmMain.ShadSelectedControl.Name & "_Shade" & frmMain.imgShadCount & ".bmp") = True Then
-                My.Computer.FileSystem.DeleteFile(Application.StartupPath & "\Pictures\ShadesAndBorders\" & frmMain.ShadSelectedControl.Name & "_Shade" & frmMain.imgShadCount & ".bmp")
+            If My.Computer.FileSystem.FileExists(Application.StartupPath & "/Pictures/ShadesAndBorders/" & frmMain.ShadSelectedControl.Name & "_Shade" & frmMain.imgShadCount & ".bmp") = True Then
+                My.Computer.FileSystem.DeleteFile(Application.StartupPath & "/Pictures/ShadesAndBorders/" & frmMain.ShadSelectedControl.Name & "_Shade" & frmMain.imgShadCount & ".bmp")
             End If
-            imgShad.Save(Application.StartupPath & "\Pictures\ShadesAndBorders\" & frmMain.ShadSelectedControl.Name & "_Shade" & frmMain.imgShadCount & ".bmp")
+            imgShad.Save(Application.StartupPath & "/Pictures/ShadesAndBorders/" & frmMain.ShadSelectedControl.Name & "_Shade" & frmMain.imgShadCount & ".bmp")
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
@@ -125,7 +125,7 @@ Public Class frmShaddingEffects
         With picShadPicture
             .Location = frmMain.ShadSelectedControl.Location
             .Name = frmMain.ShadSelectedControl.Name & "_Shade"
-            .ImageLocation = Application.StartupPath & "\Pictures\ShadesAndBorders\" & frmMain.ShadSelectedControl.Name & "_Shade" & frmMain.imgShadCount & ".bmp"
+            .ImageLocation = Application.StartupPath & "/Pictures/ShadesAndBorders/" & frmMain.ShadSelectedControl.Name & "_Shade" & frmMain.imgShadCount & ".bmp"
             .BorderStyle = BorderStyle.FixedSingle
             If rdoImgLeftTop.Checked = True Then
                 .Left = .Left - CmbImgShadDistance.Text

@@ -220,7 +220,7 @@ Partial Public Class frmMain
             ' The & suffix makes 100 a Long, selecting the Long overload of EncoderParameter.
             myEncoderParameter = New EncoderParameter(myEncoder, 100&)
             myEncoderParameters.Param(0) = myEncoderParameter
-            m_OrigImage.Save(Application.StartupPath & "\CurrentFlyer\bg1.bmp", myImageCodecInfo, myEncoderParameters)
+            m_OrigImage.Save(Application.StartupPath & "/CurrentFlyer/bg1.bmp", myImageCodecInfo, myEncoderParameters)
             ' Reached only when the save succeeds.
             lvLayouts.BackColor = Color.WhiteSmoke
 
@@ -250,14 +250,14 @@ Partial Public Class frmMain
             ImageX = ImageY / multi
             XStartPoint = (PicEnterData.Width - ImageX) / 2
             I = PicEnterData.BackgroundImage.Width / ImageX
-            m_OrigImage = System.Drawing.Image.FromFile(Application.StartupPath & "\No Image(P).jpg")
+            m_OrigImage = System.Drawing.Image.FromFile(Application.StartupPath & "/No Image(P).jpg")
         ElseIf PicEnterData.BackgroundImage.Height <= PicEnterData.BackgroundImage.Width Then      'Landscape
             ImageX = PicEnterData.Width - 2
             multi = PicEnterData.BackgroundImage.Width / PicEnterData.BackgroundImage.Height
             ImageY = ImageX / multi
             YStartPoint = (PicEnterData.Height - ImageY) / 2
             I = PicEnterData.BackgroundImage.Height / ImageY
-            m_OrigImage = System.Drawing.Image.FromFile(Application.StartupPath & "\No Image(LS).jpg")
+            m_OrigImage = System.Drawing.Image.FromFile(Application.StartupPath & "/No Image(LS).jpg")
         End If
 
 
@@ -426,19 +426,19 @@ Partial Public Class frmMain
         ' Orientation is read from the canvas, which is the placeholder page. A square page counts
         ' as portrait and sets FlagSuperImpose to True.
         If m_OrigImage.Width > m_OrigImage.Height Then
-            m_OrigImage = MergeImages(Image.FromFile(Application.StartupPath & "\Black(L).gif"), m_OrigImage)
+            m_OrigImage = MergeImages(Image.FromFile(Application.StartupPath & "/Black(L).gif"), m_OrigImage)
             FlagSuperImpose = False
         Else
             FlagSuperImpose = True
-            m_OrigImage = MergeImages(Image.FromFile(Application.StartupPath & "\Black(P).gif"), m_OrigImage)
+            m_OrigImage = MergeImages(Image.FromFile(Application.StartupPath & "/Black(P).gif"), m_OrigImage)
         End If
-        m_OrigImage = MergeImages(m_OrigImage, Image.FromFile(Application.StartupPath & "\NoImage.jpg"))
+        m_OrigImage = MergeImages(m_OrigImage, Image.FromFile(Application.StartupPath & "/NoImage.jpg"))
         ' The composed page is written as BMP. GetThumbnail then receives a fresh Image loaded
         ' from that file, together with 20, the layout path and the orientation flag.
-        m_OrigImage.Save(Application.StartupPath & "\CurrentFlyer\Thumbnail.BMP", ImageFormat.Bmp)
+        m_OrigImage.Save(Application.StartupPath & "/CurrentFlyer/Thumbnail.BMP", ImageFormat.Bmp)
 
 
-        GetThumbnail(Image.FromFile(Application.StartupPath & "\CurrentFlyer\Thumbnail.BMP"), 20, LAYOUTPATH, FlagSuperImpose)
+        GetThumbnail(Image.FromFile(Application.StartupPath & "/CurrentFlyer/Thumbnail.BMP"), 20, LAYOUTPATH, FlagSuperImpose)
     End Sub
     Private Sub btnUpload_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnUpload.Click
         ' Show opens the upload window without blocking this form.
@@ -541,7 +541,7 @@ Partial Public Class frmMain
 
         ' The attachment path is fixed, so the flyer must already have been written there before
         ' this runs.
-        MAPIMessages1.AttachmentPathName = Application.StartupPath & "\CurrentFlyer\Flyer.jpg"
+        MAPIMessages1.AttachmentPathName = Application.StartupPath & "/CurrentFlyer/Flyer.jpg"
 
         Try
             MAPIMessages1.ResolveName()
