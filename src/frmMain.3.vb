@@ -77,6 +77,7 @@ Partial Public Class frmMain
 
         Try
             bFilllist = True
+            varInvocke = Me
             Me.Text = ""
             ' ShowGroup, the Next and Back buttons, and the help lookup all branch on this name,
             ' so the first step must be recorded before any of them runs.
