@@ -39,9 +39,12 @@ Public Module ProgramFolder
         start.EnvironmentVariables("FLYER_TEST_CHILD") = "1"
         Using child As Process = Process.Start(start)
             Dim output As Threading.Tasks.Task(Of String) = child.StandardOutput.ReadToEndAsync()
-            Dim errors As String = child.StandardError.ReadToEnd()
-            If Not child.WaitForExit(120000) Then child.Kill()
-            Assert.True(child.ExitCode = 0, errors & output.Result)
+            Dim errors As Threading.Tasks.Task(Of String) = child.StandardError.ReadToEndAsync()
+            If Not child.WaitForExit(60000) Then
+                child.Kill()
+                Assert.True(False, "the test did not end within a minute (a window left open?)")
+            End If
+            Assert.True(child.ExitCode = 0, errors.Result & output.Result)
         End Using
         Return True
     End Function

@@ -31,17 +31,52 @@ Public Module Ui
         Application.DoEvents()
     End Sub
 
+    ''' <summary>Lets the program's queued work (such as the list fills) run for a while.</summary>
+    Public Sub Pump(Optional ByVal milliseconds As Integer = 800)
+        Dim until As Date = Date.Now.AddMilliseconds(milliseconds)
+        Do
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop While Date.Now < until
+    End Sub
+
+    ''' <summary>The text a window shows: a message box's message, else its title.</summary>
+    Public Function TextOf(ByVal window As Form) As String
+        Dim message As FieldInfo = window.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+        If message IsNot Nothing Then Return CStr(message.GetValue(window))
+        Return window.Text
+    End Function
+
+    ''' <summary>Clicks the window's button that reads caption (access keys ignored).</summary>
+    Public Sub Press(ByVal window As Control, ByVal caption As String)
+        For Each child As Control In window.Controls
+            If TypeOf child Is Button AndAlso child.Text.Replace("&", "") = caption Then
+                CType(child, Button).PerformClick()
+                Return
+            End If
+            Press(child, caption)
+        Next
+    End Sub
+
+    ''' <summary>Answers an open or save file dialog with the file path.</summary>
+    Public Sub ChooseFile(ByVal dialog As Form, ByVal path As String)
+        Dim fileName As ComboBox = dialog.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+        fileName.Text = path
+        If dialog.Controls.OfType(Of Button).Any(Function(b) b.Text = "Save") Then Press(dialog, "Save") Else Press(dialog, "Open")
+    End Sub
+
     ''' <summary>
     ''' Runs action; each modal window it opens is handed to respond (which closes it) once shown.
-    ''' Returns the texts of the windows answered, a message box's text included.
+    ''' Returns the texts of the windows answered, a message box's message included.
     ''' </summary>
     Public Function Answering(ByVal respond As Action(Of Form), ByVal action As Action) As List(Of String)
         Dim seen As New List(Of String)
-        Dim timer As New Timer With {.Interval = 200}
+        Dim answered As New HashSet(Of Form)
+        Dim timer As New Timer With {.Interval = 150}
         AddHandler timer.Tick, Sub()
                                    For Each open As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                       If open.Modal AndAlso open.Visible Then
-                                           seen.Add(open.Text & "|" & String.Join("|", open.Controls.Cast(Of Control).Select(Function(c) c.Text)))
+                                       If open.Modal AndAlso open.Visible AndAlso answered.Add(open) Then
+                                           seen.Add(TextOf(open))
                                            respond(open)
                                        End If
                                    Next
