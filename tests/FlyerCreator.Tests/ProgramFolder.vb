@@ -15,14 +15,23 @@ Public Module ProgramFolder
     <STAThread>
     Public Function Main(ByVal args() As String) As Integer
         Dim testClass As Type = GetType(ProgramFolder).Assembly.GetType(args(0))
+        Dim result As Integer = 0
         Try
             testClass.GetMethod(args(1)).Invoke(Activator.CreateInstance(testClass), Nothing)
-            Return 0
         Catch ex As TargetInvocationException
             Console.Error.WriteLine(ex.InnerException.ToString())
-            Return 1
+            result = 1
         End Try
+        ' Ends at once: Mono's finalizers for the forms left at exit can fail on fonts already freed.
+        Console.Out.Flush()
+        Console.Error.Flush()
+        _exit(result)
+        Return result
     End Function
+
+    <Runtime.InteropServices.DllImport("libc")>
+    Private Sub _exit(ByVal status As Integer)
+    End Sub
 
     ''' <summary>
     ''' In the test host: runs the calling test in a child process from the program's folder,

@@ -77,7 +77,9 @@ Public Module Ui
                                    For Each open As Form In Application.OpenForms.Cast(Of Form).ToList()
                                        If open.Modal AndAlso open.Visible AndAlso answered.Add(open) Then
                                            seen.Add(TextOf(open))
-                                           respond(open)
+                                           ' Answered from the queue, so the timer keeps ticking for
+                                           ' the windows that the answer itself opens.
+                                           open.BeginInvoke(respond, open)
                                        End If
                                    Next
                                End Sub
