@@ -47,16 +47,18 @@ Public Module Ui
         Return window.Text
     End Function
 
-    ''' <summary>Clicks the window's button that reads caption (access keys ignored).</summary>
-    Public Sub Press(ByVal window As Control, ByVal caption As String)
+    ''' <summary>Clicks the shown button of the window that reads caption (access keys ignored).</summary>
+    Public Function Press(ByVal window As Control, ByVal caption As String) As Boolean
         For Each child As Control In window.Controls
+            If Not child.Visible Then Continue For
             If TypeOf child Is Button AndAlso child.Text.Replace("&", "") = caption Then
                 CType(child, Button).PerformClick()
-                Return
+                Return True
             End If
-            Press(child, caption)
+            If Press(child, caption) Then Return True
         Next
-    End Sub
+        Return False
+    End Function
 
     ''' <summary>Answers an open or save file dialog with the file path.</summary>
     Public Sub ChooseFile(ByVal dialog As Form, ByVal path As String)
