@@ -281,7 +281,7 @@ Partial Public Class frmMain
                     objPicture.TabIndex = CInt(lSequenceNo)
                     ' The new picture's combo entry is selected, which raises SelectedIndexChanged
                     ' and selects a control through CreateTextControl.
-                    CmbProperties.SelectedIndex = strControlNames.Count + 1
+                    CmbProperties.SelectedIndex = strControlNames.Count - 1
                 End If
             End If
         Catch ex As Exception

@@ -65,12 +65,13 @@ Public Class EditTests
     End Sub
 
     <Fact>
-    Public Sub AddImageThenDoubleClickOpensAPictureIntoIt()
+    Public Sub AddedImageIsPickedAndDoubleClickOpensAPictureIntoIt()
         If RanInProgramFolder(Me) Then Return
         Dim main As frmMain = LayoutTests.ToEnterData("Sale.jpg")
         Click(main.btnImage)
         Dim added As PictureBox = CType(main.PicEnterData.Controls("pictureBox2"), PictureBox)
         Assert.Equal(Application.StartupPath & "/Blank.jpg", added.ImageLocation)
+        Assert.Equal("Picture <<Picture>>", main.CmbProperties.Text)
         Dim logo As String = Application.StartupPath & "/Pictures/Logo.jpg"
         Answering(Sub(dialog) ChooseFile(dialog, logo), Sub() main.DynaDblClick(added, EventArgs.Empty))
         Pump()
