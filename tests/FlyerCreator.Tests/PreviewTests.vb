@@ -1,0 +1,95 @@
+Imports FlyerCreator
+
+''' <summary>Jobs 8, 9 and 10: the preview, saving the flyer and printing it.</summary>
+Public Class PreviewTests
+
+    ''' <summary>
+    ''' From the start to step 4 of the layout; then the flyer files are written again, as the
+    ''' registered program keeps them (the licence check deletes them from an unregistered one).
+    ''' </summary>
+    Friend Shared Function ToPreview(ByVal layout As String) As frmMain
+        Dim main As frmMain = LayoutTests.ToEnterData(layout)
+        Click(main.btnNext)
+        CallPrivate(main, "MergeTemplate")
+        Return main
+    End Function
+
+    ''' <summary>Save on step 4, answering the save dialog with the file.</summary>
+    Private Shared Sub SaveFlyer(ByVal main As frmMain, ByVal file As String)
+        Answering(Sub(dialog) ChooseFile(dialog, file), Sub() Click(main.btnSave))
+    End Sub
+
+    <Fact>
+    Public Sub PreviewShowsTheMergedFlyerInTheReportOfItsOrientation()
+        If RanInProgramFolder(Me) Then Return
+        Dim main As frmMain = LayoutTests.ToEnterData("Sale.jpg")
+        Click(main.btnNext)
+        Assert.IsType(Of rptPortrait)(main.CrystalReportViewer1.ReportSource)
+        Assert.Equal(New Size(612, 792), main.CrystalReportViewer1.GetPage().Size)
+        Assert.False(File.Exists(Application.StartupPath & "/CurrentFlyer/Flyer.jpg"))
+        Assert.False(main.btnPrint.Enabled)
+        Click(main.btnBack)
+        Click(main.btnBack)
+        Click(main.btnBack)
+        main.lvLayouts.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "Meeting.jpg").Selected = True
+        Click(main.btnNext)
+        Pump()
+        Click(main.btnNext)
+        Click(main.btnNext)
+        Dim report As rptLandscape = Assert.IsType(Of rptLandscape)(main.CrystalReportViewer1.ReportSource)
+        Assert.Equal(CrystalDecisions.Shared.PaperOrientation.Landscape, report.PrintOptions.PaperOrientation)
+        Assert.Equal(0, report.PrintOptions.PageMargins.leftMargin)
+        Assert.Equal(New Size(792, 612), main.CrystalReportViewer1.GetPage().Size)
+    End Sub
+
+    <Fact>
+    Public Sub SavedPdfHasOnePageOfTheFlyersOrientation()
+        If RanInProgramFolder(Me) Then Return
+        Dim pdf As String = Path.Combine(Path.GetTempPath(), "flyer-test.pdf")
+        File.Delete(pdf)
+        Try
+            Dim main As frmMain = ToPreview("Meeting.jpg")
+            SaveFlyer(main, pdf)
+            Dim text As String = File.ReadAllText(pdf)
+            Assert.StartsWith("%PDF", text)
+            Assert.Matches("/MediaBox ?\[0 0 792 612\]", text)
+            Assert.Matches("/Count 1\b", text)
+        Finally
+            File.Delete(pdf)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SavedPicturesHaveTheFlyersSizeInEachFormat()
+        If RanInProgramFolder(Me) Then Return
+        Dim main As frmMain = ToPreview("Sale.jpg")
+        For Each format As Imaging.ImageFormat In {Imaging.ImageFormat.Jpeg, Imaging.ImageFormat.Gif, Imaging.ImageFormat.Bmp, Imaging.ImageFormat.Tiff}
+            Dim file As String = Path.Combine(Path.GetTempPath(), "flyer-test." & If(format.Equals(Imaging.ImageFormat.Jpeg), "jpg", format.ToString().ToLower()))
+            IO.File.Delete(file)
+            Try
+                SaveFlyer(main, file)
+                Using saved As Image = Image.FromFile(file)
+                    Assert.Equal(format, saved.RawFormat)
+                    Assert.Equal(New Size(612, 792), saved.Size)
+                End Using
+            Finally
+                IO.File.Delete(file)
+            End Try
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub PrintPutsOnePageOnTheDefaultPrinter()
+        If RanInProgramFolder(Me) Then Return
+        Dim printed As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+        Directory.CreateDirectory(printed)
+        Dim before As Integer = Directory.GetFiles(printed).Length
+        Dim main As frmMain = ToPreview("Sale.jpg")
+        Click(main.btnPrint)
+        Dim until As Date = Date.Now.AddSeconds(20)
+        While Directory.GetFiles(printed).Length = before AndAlso Date.Now < until
+            Threading.Thread.Sleep(200)
+        End While
+        Assert.Equal(before + 1, Directory.GetFiles(printed).Length)
+    End Sub
+End Class
