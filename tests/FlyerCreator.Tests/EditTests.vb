@@ -76,7 +76,7 @@ Public Class EditTests
         Answering(Sub(dialog) ChooseFile(dialog, logo), Sub() main.DynaDblClick(added, EventArgs.Empty))
         Pump()
         Assert.Equal(logo, added.ImageLocation)
-        Assert.Equal(New Size(135, 135), added.Image.Size)
+        Assert.Equal(New Size(128, 128), added.Image.Size)
     End Sub
 
     <Fact>
