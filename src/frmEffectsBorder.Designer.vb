@@ -55,7 +55,7 @@ Partial Class frmEffectsBorder
         '
         'btnTextBorderColor
         '
-        Me.btnTextBorderColor.BackColor = System.Drawing.Color.Black
+        Me.btnTextBorderColor.BackColor = System.Drawing.Color.Silver
         Me.btnTextBorderColor.Location = New System.Drawing.Point(128, 27)
         Me.btnTextBorderColor.Name = "btnTextBorderColor"
         Me.btnTextBorderColor.Size = New System.Drawing.Size(67, 23)
@@ -137,7 +137,7 @@ Partial Class frmEffectsBorder
         '
         'btnImgBorderColor
         '
-        Me.btnImgBorderColor.BackColor = System.Drawing.Color.Black
+        Me.btnImgBorderColor.BackColor = System.Drawing.Color.Silver
         Me.btnImgBorderColor.Location = New System.Drawing.Point(128, 27)
         Me.btnImgBorderColor.Name = "btnImgBorderColor"
         Me.btnImgBorderColor.Size = New System.Drawing.Size(67, 23)

@@ -40,15 +40,15 @@ Public Class BorderTests
         expected.Inflate(4, 4)
         Assert.Equal(expected, frame.Bounds)
         Click(main.btnNext)
-        ' The border merge draws only borders, shades and pictures, so black here is the border.
+        ' The border merge draws only borders, shades and pictures, so silver here is the border.
         Using merged As New Bitmap(Application.StartupPath & "/CurrentFlyer/bg1.bmp")
-            Dim black As Integer = 0
+            Dim silver As Integer = 0
             For x As Integer = 0 To merged.Width - 1 Step 3
                 For y As Integer = 0 To merged.Height - 1 Step 3
-                    If merged.GetPixel(x, y).ToArgb() = Color.Black.ToArgb() Then black += 1
+                    If merged.GetPixel(x, y).ToArgb() = Color.Silver.ToArgb() Then silver += 1
                 Next
             Next
-            Assert.InRange(black, 500, 2000)
+            Assert.InRange(silver, 500, 2000)
         End Using
     End Sub
 
