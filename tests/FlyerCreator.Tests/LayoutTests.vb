@@ -15,6 +15,18 @@ Public Class LayoutTests
         End Using
     End Function
 
+    ''' <summary>Runs test, then puts back Flyers.mdb and removes the layout "My Test" that it saved.</summary>
+    Private Shared Sub SavingMyTest(ByVal test As Action)
+        File.Copy(Database, Database & ".bak", True)
+        Try
+            test()
+        Finally
+            File.Copy(Database & ".bak", Database, True)
+            File.Delete(Database & ".bak")
+            File.Delete(Application.StartupPath & "/Layouts/Business/My Test.jpg")
+        End Try
+    End Sub
+
     ''' <summary>From the start, to step 3 of the layout of that file name.</summary>
     Friend Shared Function ToEnterData(ByVal layout As String) As frmMain
         Dim main As frmMain = StartMain()
@@ -70,50 +82,38 @@ Public Class LayoutTests
     <Fact>
     Public Sub SavedLayoutIsListedOnStepOneAndLoadsItsObjects()
         If RanInProgramFolder(Me) Then Return
-        Dim thumbnail As String = Application.StartupPath & "/Layouts/Business/My Test.jpg"
-        File.Copy(Database, Database & ".bak", True)
-        Try
-            Dim main As frmMain = ToEnterData("Sale.jpg")
-            Click(main.btnAddtext)
-            Dim added As String = main.PicEnterData.Controls.Cast(Of Control).Select(Function(c) c.Name).Except({"label1", "label2", "pictureBox1"}).Single()
-            SaveAs(main, "My Test", "Yes")
-            Assert.Equal("4", Query("select count(*) from tblLayoutObjects where LayoutPath = '/Layouts/Business/My Test.jpg'"))
-            Using thumb As New Bitmap(thumbnail)
-                Assert.Equal(New Size(99, 100), thumb.Size)
-            End Using
-            Click(main.btnBack)
-            Click(main.btnBack)
-            main.lstLayoutCategory.SelectedItem = "Business"
-            main.lvLayouts.Items.Cast(Of ListViewItem).Single(Function(i) i.Text = "My Test.jpg").Selected = True
-            CallPrivate(main, "lvLayouts_Click", main.lvLayouts, EventArgs.Empty)
-            Click(main.btnNext)
-            Pump()
-            Click(main.btnNext)
-            Assert.Equal(4, main.PicEnterData.Controls.Count)
-            Assert.Equal("Text", main.PicEnterData.Controls(added).Text)
-        Finally
-            File.Copy(Database & ".bak", Database, True)
-            File.Delete(Database & ".bak")
-            File.Delete(thumbnail)
-        End Try
+        SavingMyTest(Sub()
+                         Dim main As frmMain = ToEnterData("Sale.jpg")
+                         Click(main.btnAddtext)
+                         Dim added As String = main.PicEnterData.Controls.Cast(Of Control).Select(Function(c) c.Name).Except({"label1", "label2", "pictureBox1"}).Single()
+                         SaveAs(main, "My Test", "Yes")
+                         Assert.Equal("4", Query("select count(*) from tblLayoutObjects where LayoutPath = '/Layouts/Business/My Test.jpg'"))
+                         Using thumb As New Bitmap(Application.StartupPath & "/Layouts/Business/My Test.jpg")
+                             Assert.Equal(New Size(99, 100), thumb.Size)
+                         End Using
+                         Click(main.btnBack)
+                         Click(main.btnBack)
+                         main.lstLayoutCategory.SelectedItem = "Business"
+                         main.lvLayouts.Items.Cast(Of ListViewItem).Single(Function(i) i.Text = "My Test.jpg").Selected = True
+                         CallPrivate(main, "lvLayouts_Click", main.lvLayouts, EventArgs.Empty)
+                         Click(main.btnNext)
+                         Pump()
+                         Click(main.btnNext)
+                         Assert.Equal(4, main.PicEnterData.Controls.Count)
+                         Assert.Equal("Text", main.PicEnterData.Controls(added).Text)
+                     End Sub)
     End Sub
 
     <Fact>
     Public Sub SavingUnderAnExistingNameReplacesItsRows()
         If RanInProgramFolder(Me) Then Return
-        Dim thumbnail As String = Application.StartupPath & "/Layouts/Business/My Test.jpg"
-        File.Copy(Database, Database & ".bak", True)
-        Try
-            Dim main As frmMain = ToEnterData("Sale.jpg")
-            SaveAs(main, "My Test", "Yes")
-            Dim messages As List(Of String) = SaveAs(main, "My Test", "Yes")
-            Assert.Contains(messages, Function(m) m.Contains("Already Exist"))
-            Assert.Equal("3", Query("select count(*) from tblLayoutObjects where LayoutPath = '/Layouts/Business/My Test.jpg'"))
-        Finally
-            File.Copy(Database & ".bak", Database, True)
-            File.Delete(Database & ".bak")
-            File.Delete(thumbnail)
-        End Try
+        SavingMyTest(Sub()
+                         Dim main As frmMain = ToEnterData("Sale.jpg")
+                         SaveAs(main, "My Test", "Yes")
+                         Dim messages As List(Of String) = SaveAs(main, "My Test", "Yes")
+                         Assert.Contains(messages, Function(m) m.Contains("Already Exist"))
+                         Assert.Equal("3", Query("select count(*) from tblLayoutObjects where LayoutPath = '/Layouts/Business/My Test.jpg'"))
+                     End Sub)
     End Sub
 
     <Fact>

@@ -44,26 +44,37 @@ Public Class OutputTests
         Assert.Equal(serial, registration.GetSerialNumber())
     End Sub
 
-    ''' <summary>Serves a new folder by FTP on this machine for user "flyer", password "secret".</summary>
-    Private Shared Function StartFtpServer(ByVal folder As String, ByRef port As Integer) As Diagnostics.Process
+    ''' <summary>
+    ''' Runs test with a new folder served by FTP on this machine, on a free port, for user "flyer"
+    ''' with password "secret"; the server and the folder go afterwards.
+    ''' </summary>
+    Private Shared Sub WithFtpServer(ByVal test As Action(Of String, Integer))
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "flyer-ftp-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
         Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
         probe.Start()
-        port = CType(probe.LocalEndpoint, Net.IPEndPoint).Port
+        Dim port As Integer = CType(probe.LocalEndpoint, Net.IPEndPoint).Port
         probe.Stop()
         Dim arguments As String = "-m pyftpdlib -p " & port & " -w -d """ & folder & """ -u flyer -P secret -i 127.0.0.1"
-        Dim server As Diagnostics.Process = Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo("/usr/bin/python3", arguments) With {.UseShellExecute = False, .RedirectStandardError = True})
-        server.StandardError.ReadToEndAsync()
-        For attempt As Integer = 1 To 50
+        Using server As Diagnostics.Process = Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo("/usr/bin/python3", arguments) With {.UseShellExecute = False, .RedirectStandardError = True})
+            server.StandardError.ReadToEndAsync()
             Try
-                Using client As New Net.Sockets.TcpClient("127.0.0.1", port)
-                    Return server
-                End Using
-            Catch ex As Net.Sockets.SocketException
-                Threading.Thread.Sleep(100)
+                For attempt As Integer = 1 To 50
+                    Try
+                        Using client As New Net.Sockets.TcpClient("127.0.0.1", port)
+                        End Using
+                        Exit For
+                    Catch ex As Net.Sockets.SocketException
+                        Threading.Thread.Sleep(100)
+                    End Try
+                Next
+                test(folder, port)
+            Finally
+                server.Kill()
+                Directory.Delete(folder, True)
             End Try
-        Next
-        Return server
-    End Function
+        End Using
+    End Sub
 
     ''' <summary>Upload on step 4, then fills the upload window and presses its Upload.</summary>
     Private Shared Function Upload(ByVal main As frmMain, ByVal port As Integer, ByVal password As String) As List(Of String)
@@ -79,41 +90,25 @@ Public Class OutputTests
     <Fact>
     Public Sub UploadSendsTheFlyerAndKeepsTheSettings()
         If RanInProgramFolder(Me) Then Return
-        Dim folder As String = Path.Combine(Path.GetTempPath(), "flyer-ftp-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(folder)
-        Dim port As Integer
-        Using server As Diagnostics.Process = StartFtpServer(folder, port)
-            Try
-                Dim main As frmMain = PreviewTests.ToPreview("Sale.jpg")
-                Assert.Equal({"Flyer Uploaded"}, Upload(main, port, "secret"))
-                Assert.Equal(File.ReadAllBytes(Application.StartupPath & "/CurrentFlyer/Flyer.jpg"), File.ReadAllBytes(folder & "/spring-sale.jpg"))
-                Global.FlyerCreator.My.MySettings.Default.Reload()
-                Assert.Equal("127.0.0.1:" & port, Global.FlyerCreator.My.MySettings.Default.FTPServer)
-                Assert.Equal("spring-sale.jpg", Global.FlyerCreator.My.MySettings.Default.FileName)
-            Finally
-                server.Kill()
-                Directory.Delete(folder, True)
-            End Try
-        End Using
+        WithFtpServer(Sub(folder, port)
+                          Dim main As frmMain = PreviewTests.ToPreview("Sale.jpg")
+                          Assert.Equal({"Flyer Uploaded"}, Upload(main, port, "secret"))
+                          Assert.Equal(File.ReadAllBytes(Application.StartupPath & "/CurrentFlyer/Flyer.jpg"), File.ReadAllBytes(folder & "/spring-sale.jpg"))
+                          Global.FlyerCreator.My.MySettings.Default.Reload()
+                          Assert.Equal("127.0.0.1:" & port, Global.FlyerCreator.My.MySettings.Default.FTPServer)
+                          Assert.Equal("spring-sale.jpg", Global.FlyerCreator.My.MySettings.Default.FileName)
+                      End Sub)
     End Sub
 
     <Fact>
     Public Sub UploadWithAWrongPasswordShowsTheRefusalAndSendsNothing()
         If RanInProgramFolder(Me) Then Return
-        Dim folder As String = Path.Combine(Path.GetTempPath(), "flyer-ftp-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(folder)
-        Dim port As Integer
-        Using server As Diagnostics.Process = StartFtpServer(folder, port)
-            Try
-                Dim main As frmMain = PreviewTests.ToPreview("Sale.jpg")
-                Dim messages As List(Of String) = Upload(main, port, "wrong")
-                Assert.Contains(messages, Function(m) m.Contains("530"))
-                Assert.Empty(Directory.GetFiles(folder))
-                Assert.True(Application.OpenForms.OfType(Of frmFTP).Single().Visible)
-            Finally
-                server.Kill()
-                Directory.Delete(folder, True)
-            End Try
-        End Using
+        WithFtpServer(Sub(folder, port)
+                          Dim main As frmMain = PreviewTests.ToPreview("Sale.jpg")
+                          Dim messages As List(Of String) = Upload(main, port, "wrong")
+                          Assert.Contains(messages, Function(m) m.Contains("530"))
+                          Assert.Empty(Directory.GetFiles(folder))
+                          Assert.True(Application.OpenForms.OfType(Of frmFTP).Single().Visible)
+                      End Sub)
     End Sub
 End Class
