@@ -28,27 +28,32 @@ Public Class BorderTests
     End Sub
 
     <Fact>
-    Public Sub BorderOnALabelKeepsItsWidthInTagAndIsMerged()
+    Public Sub BorderOnALabelIsMergedEvenlyRoundItsText()
         If RanInProgramFolder(Me) Then Return
         Dim main As frmMain = LayoutTests.ToEnterData("Sale.jpg")
         Dim subtitle As Control = main.PicEnterData.Controls("label2")
         Border(main, subtitle, "OK")
-        Border(main, subtitle, "OK")
+        main.DynaClick(subtitle, EventArgs.Empty)
+        Answering(Sub(dialog)
+                      CType(dialog, frmEffectsBorder).cmbTextBorderWidth.Text = "9"
+                      Press(dialog, "OK")
+                  End Sub, Sub() Click(main.btnBorder))
         Dim frame As Control = main.PicEnterData.Controls.Find("label2_TextBorder", True).Single()
-        Assert.Equal(4, CInt(frame.Tag))
-        Dim expected As Rectangle = subtitle.Bounds
-        expected.Inflate(4, 4)
-        Assert.Equal(expected, frame.Bounds)
+        Assert.Equal(9, CInt(frame.Tag))
+        Assert.Equal(subtitle.Bounds, frame.Bounds)
         Click(main.btnNext)
-        ' The border merge draws only borders, shades and pictures, so silver here is the border.
-        Using merged As New Bitmap(Application.StartupPath & "/CurrentFlyer/bg1.bmp")
-            Dim silver As Integer = 0
-            For x As Integer = 0 To merged.Width - 1 Step 3
-                For y As Integer = 0 To merged.Height - 1 Step 3
-                    If merged.GetPixel(x, y).ToArgb() = Color.Silver.ToArgb() Then silver += 1
-                Next
+        CallPrivate(main, "MergeTemplate")
+        ' The label's area in the 612x792 flyer, mapped as the merge maps the portrait canvas.
+        Dim shown As Long = CLng((main.PicEnterData.Height - 2) / (792 / 612))
+        Dim ratio As Double = 612 / shown
+        Dim area As New Rectangle(CInt((subtitle.Left - CLng((main.PicEnterData.Width - shown) / 2)) * ratio), CInt(subtitle.Top * ratio), CInt(subtitle.Width * ratio), CInt(subtitle.Height * ratio))
+        Dim middle As New Point(area.Left + area.Width \ 2, area.Top + area.Height \ 2)
+        Using flyer As New Bitmap(Application.StartupPath & "/CurrentFlyer/Flyer.bmp")
+            For Each outside As Integer In {4, 14}
+                Dim sides() As Color = {flyer.GetPixel(area.Left - outside, middle.Y), flyer.GetPixel(area.Right + outside, middle.Y), _
+                                        flyer.GetPixel(middle.X, area.Top - outside), flyer.GetPixel(middle.X, area.Bottom + outside)}
+                Assert.All(sides, Sub(c) Assert.Equal(outside = 4, c.ToArgb() = Color.Silver.ToArgb()))
             Next
-            Assert.InRange(silver, 500, 2000)
         End Using
     End Sub
 
