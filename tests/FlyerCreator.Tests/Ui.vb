@@ -60,8 +60,15 @@ Public Module Ui
         Return False
     End Function
 
-    ''' <summary>Answers an open or save file dialog with the file path.</summary>
+    ''' <summary>
+    ''' Answers an open or save file dialog with the file path. Mono's dialog draws the folder's
+    ''' pictures on a thread that deadlocks with a closing dialog, so that thread is stopped first.
+    ''' </summary>
     Public Sub ChooseFile(ByVal dialog As Form, ByVal path As String)
+        Dim view As Control = dialog.Controls.Cast(Of Control).First(Function(c) c.GetType().Name = "MWFFileView")
+        Dim thumbnails As Object = view.GetType().GetField("thumbCreator", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(view)
+        If thumbnails IsNot Nothing Then thumbnails.GetType().GetField("stopped", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(thumbnails, True)
+        Pump(300)
         Dim fileName As ComboBox = dialog.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
         fileName.Text = path
         If dialog.Controls.OfType(Of Button).Any(Function(b) b.Text = "Save") Then Press(dialog, "Save") Else Press(dialog, "Open")
