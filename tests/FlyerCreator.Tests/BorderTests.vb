@@ -3,10 +3,16 @@ Imports FlyerCreator
 ''' <summary>Job 6: the border dialog puts a border round the picked picture or label.</summary>
 Public Class BorderTests
 
-    ''' <summary>Picks the object and answers the border dialog with the button of that caption.</summary>
-    Private Shared Sub Border(ByVal main As frmMain, ByVal target As Control, ByVal answer As String)
+    ''' <summary>
+    ''' Picks the object and answers the border dialog with the button of that caption, after
+    ''' typing the text border's width if one is given.
+    ''' </summary>
+    Private Shared Sub Border(ByVal main As frmMain, ByVal target As Control, ByVal answer As String, Optional ByVal textWidth As String = Nothing)
         main.DynaClick(target, EventArgs.Empty)
-        Answering(Sub(dialog) Press(dialog, answer), Sub() Click(main.btnBorder))
+        Answering(Sub(dialog)
+                      If textWidth IsNot Nothing Then CType(dialog, frmEffectsBorder).cmbTextBorderWidth.Text = textWidth
+                      Press(dialog, answer)
+                  End Sub, Sub() Click(main.btnBorder))
     End Sub
 
     <Fact>
@@ -33,11 +39,7 @@ Public Class BorderTests
         Dim main As frmMain = LayoutTests.ToEnterData("Sale.jpg")
         Dim subtitle As Control = main.PicEnterData.Controls("label2")
         Border(main, subtitle, "OK")
-        main.DynaClick(subtitle, EventArgs.Empty)
-        Answering(Sub(dialog)
-                      CType(dialog, frmEffectsBorder).cmbTextBorderWidth.Text = "9"
-                      Press(dialog, "OK")
-                  End Sub, Sub() Click(main.btnBorder))
+        Border(main, subtitle, "OK", "9")
         Dim frame As Control = main.PicEnterData.Controls.Find("label2_TextBorder", True).Single()
         Assert.Equal(9, CInt(frame.Tag))
         Assert.Equal(subtitle.Bounds, frame.Bounds)
