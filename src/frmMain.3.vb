@@ -227,7 +227,9 @@ Partial Public Class frmMain
                     ' the orientation: 99 is treated as landscape further on, and any other height
                     ' as portrait. LayoutHeight is a form field, so without a selection it keeps
                     ' its earlier value.
-                    LayoutHeight = Image.FromFile(lvLayouts.SelectedItems(0).ImageKey).Height
+                    Using thumbnail As Image = Image.FromFile(lvLayouts.SelectedItems(0).ImageKey)
+                        LayoutHeight = thumbnail.Height
+                    End Using
                     If LayoutHeight = 100 Then
                         '---Portrait 
                     ElseIf LayoutHeight = 99 Then
@@ -306,6 +308,7 @@ Partial Public Class frmMain
                     ' Back path from Preview both use the bg.bmp file rather than the in-memory
                     ' image.
                     mergedImage.Save(Application.StartupPath & "/CurrentFlyer/bg.bmp", Drawing.Imaging.ImageFormat.Bmp)
+                    mergedImage.Dispose()
                     PicEnterData.BackgroundImage = Image.FromFile(Application.StartupPath & "/CurrentFlyer/bg.bmp", True)
                     Cursor.Current = Cursors.WaitCursor
                     CreateDynamicControl("")
@@ -479,9 +482,10 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' No new bitmap is made: ImageFore itself is drawn on and returned, so the caller's foreground
-    ''' image is changed in place. ImageBack is drawn at its natural size from the top-left corner,
-    ''' then ImageFore is drawn over itself at the same origin. Any exception returns Nothing.
+    ''' Returns a new bitmap of ImageFore's size: ImageFore is drawn on it, then ImageBack over it at
+    ''' its natural size, both from the top-left corner. Neither argument is drawn on; both are
+    ''' disposed, as every caller passes images that it no longer needs. Any exception returns
+    ''' Nothing.
     ''' </summary>
     Private Function MergeImages(ByVal ImageBack As Image, ByVal ImageFore As Image) As Image
 
@@ -502,14 +506,17 @@ Partial Public Class frmMain
             gr = Nothing
             back = ImageBack
             fore = ImageFore
-            combinedImage = fore
+            combinedImage = New Bitmap(fore.Width, fore.Height)
             gr = Graphics.FromImage(combinedImage)
-            gr.DrawImageUnscaled(back, 0, 0)
             gr.DrawImageUnscaled(fore, 0, 0)
+            gr.DrawImageUnscaled(back, 0, 0)
 
             ' Graphics.Save only records the drawing state and returns it. The pixels are already
             ' on combinedImage, and nothing is written to disk.
             gr.Save()
+            gr.Dispose()
+            back.Dispose()
+            fore.Dispose()
             Return combinedImage
 
 

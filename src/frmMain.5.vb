@@ -250,7 +250,6 @@ Partial Public Class frmMain
                         If Not My.Computer.FileSystem.FileExists(ObjImagePath) Then
                             ObjImagePath = Application.StartupPath & "/Blank.jpg"
                         End If
-                        ObjImagePath = ObjImagePath.Replace("'", "''")
                         objPicture.ImageLocation = ObjImagePath
                         objPicture.Image = Image.FromFile(ObjImagePath)
                         pSelectedImage = objPicture.Image
@@ -285,6 +284,7 @@ Partial Public Class frmMain
                 End If
             End If
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
     End Sub
     Private Sub CmbProperties_MouseHover(ByVal sender As Object, ByVal e As EventArgs) Handles CmbProperties.MouseHover
@@ -324,20 +324,23 @@ Partial Public Class frmMain
             Dim TImage As Image
             TImage = Image.FromFile(Me.OpenFileDialog1.FileName)
 
-            ' The prompt appears only when both dimensions differ from the expected size. For
-            ' example, a 700-wide, 792-high image has Height <> 792 False, so it is added without
-            ' asking.
-            If Me.LayoutHeight = 100 And TImage.Height <> 792 And TImage.Width <> 612 Then
+            ' The prompt appears when either dimension differs from the expected size. For
+            ' example, a 700-wide, 792-high image asks first; a picture declined is released.
+            If Me.LayoutHeight = 100 And (TImage.Height <> 792 Or TImage.Width <> 612) Then
                 If MsgBox("Select Portrait Custom Image for better quality with Diemensions" & vbCrLf & "Height=792 and Width=612 and Resolution=96" & vbCrLf & " Do You want to continue with this image?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                     imglst.Images.Add(OpenFileDialog1.FileName, TImage)
                     lv.Items.Add(My.Computer.FileSystem.GetFileInfo(OpenFileDialog1.FileName).Name, OpenFileDialog1.FileName)
                     My.Computer.FileSystem.CopyFile(OpenFileDialog1.FileName, Application.StartupPath & "/" & folderpath & "/" & My.Computer.FileSystem.GetFileInfo(OpenFileDialog1.FileName).Name, True)
+                Else
+                    TImage.Dispose()
                 End If
-            ElseIf Me.LayoutHeight = 99 And TImage.Height <> 612 And TImage.Width <> 792 Then
+            ElseIf Me.LayoutHeight = 99 And (TImage.Height <> 612 Or TImage.Width <> 792) Then
                 If MsgBox("Select Landscape Custom Image for better quality with Diemensions" & vbCrLf & "Height=612 and Width=792 and Resolution=96" & vbCrLf & " Do You want to continue with this image?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                     imglst.Images.Add(OpenFileDialog1.FileName, TImage)
                     lv.Items.Add(My.Computer.FileSystem.GetFileInfo(OpenFileDialog1.FileName).Name, OpenFileDialog1.FileName)
                     My.Computer.FileSystem.CopyFile(OpenFileDialog1.FileName, Application.StartupPath & "/" & folderpath & "/" & My.Computer.FileSystem.GetFileInfo(OpenFileDialog1.FileName).Name, True)
+                Else
+                    TImage.Dispose()
                 End If
             Else
                 imglst.Images.Add(OpenFileDialog1.FileName, TImage)
@@ -411,16 +414,17 @@ Partial Public Class frmMain
                                 ' Left and top edge drags move that edge and change the size by
                                 ' the same amount the other way. For example, e.X = -10 moves Left
                                 ' 10 pixels left and makes Width 10 pixels larger.
-                                If mousepos = 1 Or mousepos = 2 Then
+                                If mousepos = 1 Then
                                     ctlDynamic.Left += e.X
                                     ctlDynamic.Width += -e.X
+                                ElseIf mousepos = 2 Then
                                     ctlDynamic.Top += e.Y
                                     ctlDynamic.Height += -e.Y
-                                Else
-                                    ' Right and bottom edge drags set both width and height to the
-                                    ' pointer position inside the control, so both dimensions
-                                    ' follow the mouse.
+                                ElseIf mousepos = 3 Then
+                                    ' Right and bottom edge drags set the width or the height to
+                                    ' the pointer position inside the control.
                                     ctlDynamic.Width = e.X
+                                Else
                                     ctlDynamic.Height = e.Y
                                 End If
                             Else

@@ -266,15 +266,23 @@ Partial Public Class frmMain
                 ' Alpha is forced to 255 so the text is always drawn fully opaque.
                 Dim ForeColorBrush As New SolidBrush(Color.FromArgb(255, ctlArrayLabel(0).ForeColor))
                 e.Graphics.DrawString(ctlArrayLabel(0).Tag, ctlArrayLabel(0).Font, ForeColorBrush, 0, 0, drawFormat)
+                ForeColorBrush.Dispose()
+                drawFormat.Dispose()
             Else
                 ' AutoSize = False marks a label that an earlier rotated paint squared, so only
                 ' such labels are restored.
                 If ctlArrayLabel(0).AutoSize = False Then
-                    ctlArrayLabel(0).Top = ctlArrayLabel(0).Top + (lHeight / 2)
                     ' Text is restored from Tag before AutoSize is turned back on, so the label
                     ' resizes to fit the text again.
                     ctlArrayLabel(0).Text = ctlArrayLabel(0).Tag
                     ctlArrayLabel(0).AutoSize = True
+                    ' The side that the rotated paint shifted is moved back: Top for a label wider
+                    ' than tall, Left for one taller than wide.
+                    If ctlArrayLabel(0).Width > ctlArrayLabel(0).Height Then
+                        ctlArrayLabel(0).Top = ctlArrayLabel(0).Top + (lHeight / 2)
+                    Else
+                        ctlArrayLabel(0).Left = ctlArrayLabel(0).Left + (lHeight / 2)
+                    End If
                 End If
 
             End If
@@ -338,8 +346,8 @@ Partial Public Class frmMain
 
     End Sub
     ''' <summary>
-    ''' Removes the editor without copying its text; the text already reached the label through
-    ''' TextBoxKeyPress.
+    ''' Copies the editor's text into the label and removes the editor; KeyPress copies the text
+    ''' before its key is typed in, so the last key reaches the label only here.
     ''' </summary>
     Public Sub TextBoxLostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
 
@@ -347,6 +355,7 @@ Partial Public Class frmMain
 
         Dim ctlTextBox() As Control = PicEnterData.Controls.Find("Text1", True)
         If ctlTextBox.Length > 0 Then
+            strCurrentLabelName.Text = ctlTextBox(0).Text
             PicEnterData.Controls.Remove(ctlTextBox(0))
         End If
     End Sub
@@ -394,7 +403,7 @@ Partial Public Class frmMain
                             ' Saves images under the application folder as relative paths, so
                             ' /App/Pictures/a.jpg is stored as /Pictures/a.jpg when the startup
                             ' path is /App.
-                            If ImagePath.StartsWith(Application.StartupPath) Then ImagePath = ImagePath.Remove(0, Application.StartupPath.Length)
+                            If ImagePath IsNot Nothing AndAlso ImagePath.StartsWith(Application.StartupPath) Then ImagePath = ImagePath.Remove(0, Application.StartupPath.Length)
                             ' Converting the enum to a String stores its numeric value, not its
                             ' name.
                             SizeMode = imgImage.SizeMode
@@ -448,9 +457,10 @@ Partial Public Class frmMain
 
                     Next
                 Catch ex As Exception
-                    ' An error stops the loop; rows already inserted for earlier controls stay in
-                    ' the table.
+                    ' An error stops the loop and the save; rows already inserted for earlier
+                    ' controls stay in the table, but no thumbnail is written for the layout.
                     MsgBox(ex.Message)
+                    Exit Sub
                 End Try
             End Using
             If conn.State = ConnectionState.Open Then conn.Close()

@@ -241,6 +241,8 @@ Partial Public Class frmMain
         ' upper-right and lower-left corners. The fourth corner is implied, which is why the array
         ' was trimmed to three.
         gr_dest.DrawImage(bm, corners)
+        gr_dest.Dispose()
+        bm.Dispose()
 
         pic.Image = bm_dest
         Cursor.Current = Cursors.Default
@@ -376,7 +378,9 @@ Partial Public Class frmMain
 
                         Dim zoom As Single
                         zoom = CSng(ratio)
-                        Dim TextFont As New System.Drawing.Font(ctrl.Font.FontFamily, ctrl.Font.Size * zoom, ctrl.Font.Style)
+                        ' The label's own font size: the bitmap has the label's screen size, and
+                        ' stretching it into ORect below does the scaling.
+                        Dim TextFont As New System.Drawing.Font(ctrl.Font.FontFamily, ctrl.Font.Size, ctrl.Font.Style)
                         ' The drawn text comes from Tag, not Text, so Tag must hold the label's
                         ' content.
                         gOldGraph.DrawString(CStr(ctrl.Tag), TextFont, TextBrush, 0, 0, TextFormat)
@@ -400,6 +404,13 @@ Partial Public Class frmMain
 
                         ImgGrp.Dispose()
                         m_OrigImage = bmDest1
+                        ' The copy label is taken off the canvas again, with what drew the text.
+                        obj2.Dispose()
+                        gOldGraph.Dispose()
+                        bmImage.Dispose()
+                        TextFont.Dispose()
+                        TextBrush.Dispose()
+                        ShadeBr.Dispose()
 
                     Else
 
@@ -434,6 +445,7 @@ Partial Public Class frmMain
                         ImgGrp.DrawImage(bmTemp, ORect)
                         ImgGrp.Dispose()
                         m_OrigImage = bmDest
+                        obj2.Dispose()
                     End If
 
                 End If

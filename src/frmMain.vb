@@ -131,7 +131,7 @@ Partial Public Class frmMain
     ''' Copies a pixel block from one device context to another, combining source and destination by
     ''' the raster operation in dwRop, such as the constants below.
     ''' </summary>
-    Private Declare Function BitBlt Lib "gdi32" (ByVal hDestDC As Long, ByVal x As Long, ByVal y As Long, ByVal nWidth As Long, ByVal nHeight As Long, ByVal hSrcDC As Long, ByVal xSrc As Long, ByVal ySrc As Long, ByVal dwRop As Long) As Long
+    Private Declare Function BitBlt Lib "gdi32" (ByVal hDestDC As IntPtr, ByVal x As Integer, ByVal y As Integer, ByVal nWidth As Integer, ByVal nHeight As Integer, ByVal hSrcDC As IntPtr, ByVal xSrc As Integer, ByVal ySrc As Integer, ByVal dwRop As Integer) As Integer
     Private Declare Function SendMessage Lib "User32" Alias "SendMessageA" (ByVal hWnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByRef lParam As Long) As Integer
     ''' <summary>
     ''' Raster operations for BitBlt: SRCCOPY copies the source, SRCAND ANDs source with
@@ -152,12 +152,12 @@ Partial Public Class frmMain
     ''' gives the window's show state.
     ''' </summary>
     Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" _
-         (ByVal hWnd As Long, _
+         (ByVal hWnd As IntPtr, _
          ByVal lpOperation As String, _
          ByVal lpFile As String, _
          ByVal lpParameters As String, _
          ByVal lpDirectory As String, _
-         ByVal nShowCmd As Long) As Long
+         ByVal nShowCmd As Integer) As IntPtr
     ''' <summary>
     ''' Ends mouse capture by this thread's window so that a following system drag can take over the
     ''' mouse.
@@ -184,7 +184,7 @@ Partial Public Class frmMain
     ''' Works like BitBlt but scales the source rectangle to the destination size and skips every
     ''' pixel of colour crTransparent.
     ''' </summary>
-    Private Declare Function TransparentBlt Lib "msimg32.dll" (ByVal hdc As Long, ByVal x As Long, ByVal y As Long, ByVal nWidth As Long, ByVal nHeight As Long, ByVal hSrcDC As Long, ByVal xSrc As Long, ByVal ySrc As Long, ByVal nSrcWidth As Long, ByVal nSrcHeight As Long, ByVal crTransparent As Long) As Boolean
+    Private Declare Function TransparentBlt Lib "msimg32.dll" (ByVal hdc As IntPtr, ByVal x As Integer, ByVal y As Integer, ByVal nWidth As Integer, ByVal nHeight As Integer, ByVal hSrcDC As IntPtr, ByVal xSrc As Integer, ByVal ySrc As Integer, ByVal nSrcWidth As Integer, ByVal nSrcHeight As Integer, ByVal crTransparent As Integer) As Boolean
 #Region " Flyer Variables "
     Private _mouseDown As Boolean = False
     Private lblCount As Integer = 0

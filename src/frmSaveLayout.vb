@@ -33,6 +33,11 @@ Public Class frmSaveLayout
             txtTemplateName.Focus()
             Return
         End If
+        If Trim(txtTemplateName.Text) = "" Then
+            MsgBox("Enter a name for the Template/Layout", MsgBoxStyle.SystemModal)
+            txtTemplateName.Focus()
+            Return
+        End If
 
         ' The existence test needs the absolute path, while the value stored and passed on stays
         ' relative to Application.StartupPath.
@@ -57,13 +62,15 @@ Public Class frmSaveLayout
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+        ' Nothing tells frmMain that no layout is to be saved, whatever an earlier save left there.
+        frmMain.layoutpath = Nothing
         Me.Close()
     End Sub
 
 
     ''' <summary>
-    ''' Deletes every tblLayoutObjects row whose LayoutPath equals strLayoutPath. Query errors are
-    ''' only shown in a message box, so the save still goes on.
+    ''' Deletes every tblLayoutObjects row whose LayoutPath equals strLayoutPath. A query error is
+    ''' shown in a message box and clears strLPath, so the save does not go on.
     ''' </summary>
     Private Sub DeleteExisting(ByVal strLayoutPath As String)
         Dim OleDbdeleteConn As New System.Data.OleDb.OleDbConnection
@@ -86,6 +93,7 @@ Public Class frmSaveLayout
 
             Catch Ex As Exception
                 MsgBox(Ex.Message)
+                strLPath = Nothing
             End Try
         End Using
 

@@ -14,7 +14,7 @@ Public Class frmShaddingEffects
     Private Const SRCAND As Integer = &H8800C6
     Private Const SRCCOPY As Integer = &HCC0020
 
-    Private Declare Function BitBlt Lib "gdi32" (ByVal hDestDC As Long, ByVal x As Long, ByVal y As Long, ByVal nWidth As Long, ByVal nHeight As Long, ByVal hSrcDC As Long, ByVal xSrc As Long, ByVal ySrc As Long, ByVal dwRop As Long) As Long
+    Private Declare Function BitBlt Lib "gdi32" (ByVal hDestDC As IntPtr, ByVal x As Integer, ByVal y As Integer, ByVal nWidth As Integer, ByVal nHeight As Integer, ByVal hSrcDC As IntPtr, ByVal xSrc As Integer, ByVal ySrc As Integer, ByVal dwRop As Integer) As Integer
     ''' <summary>
     ''' Sent with HTCAPTION from the mouse-move handler so Windows treats a drag on the form's body
     ''' as a drag of its caption.
@@ -25,12 +25,12 @@ Public Class frmShaddingEffects
           (ByVal hWnd As Integer, ByVal wMsg As Integer, _
           ByVal wParam As Integer, ByRef lParam As Long) As Integer
     Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" _
-                        (ByVal hWnd As Long, _
+                        (ByVal hWnd As IntPtr, _
                          ByVal lpOperation As String, _
                          ByVal lpFile As String, _
                          ByVal lpParameters As String, _
                          ByVal lpDirectory As String, _
-                         ByVal nShowCmd As Long) As Long
+                         ByVal nShowCmd As Integer) As IntPtr
     Private Declare Sub ReleaseCapture Lib "User32" Alias "ReleaseCapture" ()
 #End Region
 
@@ -106,17 +106,21 @@ Public Class frmShaddingEffects
         Dim brShadBrush As New SolidBrush(Color.FromArgb(255, btnImgShadeColor.BackColor))
         grShadPaint.FillRectangle(brShadBrush, 0, 0, imgShad.Width, imgShad.Height)
         grShadPaint.Save()
+        grShadPaint.Dispose()
+        brShadBrush.Dispose()
         Try
             ' The target path is <startup>/Pictures/ShadesAndBorders/<owner>_Shade<count>.bmp,
             ' e.g. pic1_Shade3.bmp, and an existing file of that name is deleted first. A failure
-            ' is only shown in a message box, and the shade is still pointed at that path
-            ' afterwards.
+            ' is shown in a message box and no shade is made; the dialog stays open.
             If My.Computer.FileSystem.FileExists(Application.StartupPath & "/Pictures/ShadesAndBorders/" & frmMain.ShadSelectedControl.Name & "_Shade" & frmMain.imgShadCount & ".bmp") = True Then
                 My.Computer.FileSystem.DeleteFile(Application.StartupPath & "/Pictures/ShadesAndBorders/" & frmMain.ShadSelectedControl.Name & "_Shade" & frmMain.imgShadCount & ".bmp")
             End If
             imgShad.Save(Application.StartupPath & "/Pictures/ShadesAndBorders/" & frmMain.ShadSelectedControl.Name & "_Shade" & frmMain.imgShadCount & ".bmp")
         Catch ex As Exception
             MsgBox(ex.Message)
+            Exit Sub
+        Finally
+            imgShad.Dispose()
         End Try
 
         ' The shade starts at the owner's location and moves by the distance on both axes. E.g. an
@@ -167,13 +171,12 @@ Public Class frmShaddingEffects
     End Sub
 
     ''' <summary>
-    ''' The dialog's result isn't checked, so on Cancel the button takes the dialog's starting
-    ''' colour, black. The button's BackColor is where the OK handler reads the colour.
+    ''' The chosen colour goes to the button only on OK, so Cancel keeps the earlier one. The
+    ''' button's BackColor is where the OK handler reads the colour.
     ''' </summary>
     Private Sub btnImgShadeColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnImgShadeColor.Click
         Dim clrShadeColor As New ColorDialog
-        clrShadeColor.ShowDialog()
-        btnImgShadeColor.BackColor = clrShadeColor.Color
+        If clrShadeColor.ShowDialog() = DialogResult.OK Then btnImgShadeColor.BackColor = clrShadeColor.Color
     End Sub
 
     ''' <summary>
@@ -192,8 +195,7 @@ Public Class frmShaddingEffects
 
     Private Sub btnTextShadeColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTextShadeColor.Click
         Dim clrShadeColor As New ColorDialog
-        clrShadeColor.ShowDialog()
-        btnTextShadeColor.BackColor = clrShadeColor.Color
+        If clrShadeColor.ShowDialog() = DialogResult.OK Then btnTextShadeColor.BackColor = clrShadeColor.Color
         Dim strShadeColor As String
         strShadeColor = clrShadeColor.Color.ToString
     End Sub

@@ -10,13 +10,12 @@ Partial Public Class frmMain
     ''' Burns the designed items into the full-resolution background. Each on-screen rectangle is
     ''' mapped back to image pixels, the item is drawn at that scale, and the result is written to
     ''' bg1.bmp in the CurrentFlyer folder. Any exception, including a failed cast or save, is
-    ''' swallowed, and whatever was drawn up to that point stays on the canvas.
+    ''' shown in a message box.
     ''' </summary>
     Private Sub MergePicOnBgImage()
         Try
-            ' No copy is made, so the drawing below changes the Bitmap that PicEnterData is
-            ' showing.
-            m_OrigImage = PicEnterData.BackgroundImage
+            ' A copy is drawn on, so the Bitmap that PicEnterData is showing stays as it was.
+            m_OrigImage = New Bitmap(PicEnterData.BackgroundImage)
             PicBackImage.SizeMode = PictureBoxSizeMode.AutoSize
 
             Dim I, Multi As Double
@@ -118,6 +117,9 @@ Partial Public Class frmMain
 
                             g3.Dispose()
                             m_OrigImage = bm4
+                            l1.Dispose()
+                            bm2.Dispose()
+                            DesFont.Dispose()
 
                         Else
                             ' Border labels carry their border width, in pixels, in Tag.
@@ -165,6 +167,9 @@ Partial Public Class frmMain
                             g3.DrawImage(bm5, New Rectangle(ClientRect.Location.X - CInt(l1.Tag), ClientRect.Location.Y - CInt(l1.Tag), ClientRect.Width + 2 * CInt(l1.Tag), ClientRect.Height + 2 * CInt(l1.Tag)))
                             g3.Dispose()
                             m_OrigImage = bm4
+                            l1.Dispose()
+                            bm2.Dispose()
+                            DesFont.Dispose()
 
                         End If
                     End If
@@ -225,7 +230,7 @@ Partial Public Class frmMain
             lvLayouts.BackColor = Color.WhiteSmoke
 
         Catch ex As Exception
-
+            MsgBox(ex.Message)
 
         End Try
     End Sub
@@ -351,7 +356,8 @@ Partial Public Class frmMain
                     ColorBg = New SolidBrush(Color.FromName(tmpCntrl.BackColor.Name))
                 End If
 
-                Dim font1 As New Font(tmpCntrl.Font.FontFamily, (tmpCntrl.Font.Size * CLng(I)), tmpCntrl.Font.Style)
+                ' The label's own size: stretching into ClientRect below does the scaling.
+                Dim font1 As New Font(tmpCntrl.Font.FontFamily, tmpCntrl.Font.Size, tmpCntrl.Font.Style)
                 ' The text drawn is the label's Tag, not its Text.
                 g2.DrawString(CType(tmpCntrl.Tag, String), font1, ColorTxt, 0, 0, sf)
 
@@ -372,6 +378,12 @@ Partial Public Class frmMain
                 g3.DrawImage(bm3Orig, ClientRect)
 
                 g3.Dispose()
+                g2.Dispose()
+                bm4.Dispose()
+                font1.Dispose()
+                ColorTxt.Dispose()
+                ColorBg.Dispose()
+                sf.Dispose()
 
                 m_OrigImage = bm4Orig
 
@@ -445,9 +457,9 @@ Partial Public Class frmMain
         frmFTP.Show()
     End Sub
     ''' <summary>
-    ''' Draws ImageBack and then ImageFore, unscaled, at the top-left corner onto ImageFore itself,
-    ''' and returns that same object, so the caller's foreground image is changed. On failure it
-    ''' shows the message and returns Nothing.
+    ''' Draws ImageBack and then ImageFore, unscaled, at the top-left corner onto a new bitmap of
+    ''' ImageFore's size and returns it; neither argument is changed. On failure it shows the
+    ''' message and returns Nothing.
     ''' </summary>
     Private Function MergeTemplateImages(ByVal ImageBack As Image, ByVal ImageFore As Image) As Image
         Try
@@ -457,11 +469,12 @@ Partial Public Class frmMain
 
             bmpBack = ImageBack
             bmpFore = ImageFore
-            bmpOutput = bmpFore
+            bmpOutput = New Bitmap(bmpFore.Width, bmpFore.Height)
             g2 = Graphics.FromImage(bmpOutput)
             g2.DrawImageUnscaled(bmpBack, 0, 0)
             g2.DrawImageUnscaled(bmpFore, 0, 0)
             g2.Save()
+            g2.Dispose()
             Return bmpOutput
 
         Catch ex As Exception
@@ -614,9 +627,9 @@ Partial Public Class frmMain
 
     Private Sub PicEnterData_Click(ByVal sender As Object, _
                                    ByVal e As EventArgs) Handles PicEnterData.Click
-        ' Each click nudges the slider by one step. This raises ValueChanged and rotates the
-        ' selected item further. TrackBar throws once Value would pass Maximum.
-        SlideAngle.Value += 1
+        ' Each click nudges the slider by one step, up to its Maximum. This raises ValueChanged
+        ' and rotates the selected item further.
+        If SlideAngle.Value < SlideAngle.Maximum Then SlideAngle.Value += 1
     End Sub
 
     ''' <summary>
