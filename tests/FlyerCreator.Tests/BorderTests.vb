@@ -45,10 +45,7 @@ Public Class BorderTests
         Assert.Equal(subtitle.Bounds, frame.Bounds)
         Click(main.btnNext)
         CallPrivate(main, "MergeTemplate")
-        ' The label's area in the 612x792 flyer, mapped as the merge maps the portrait canvas.
-        Dim shown As Long = CLng((main.PicEnterData.Height - 2) / (792 / 612))
-        Dim ratio As Double = 612 / shown
-        Dim area As New Rectangle(CInt((subtitle.Left - CLng((main.PicEnterData.Width - shown) / 2)) * ratio), CInt(subtitle.Top * ratio), CInt(subtitle.Width * ratio), CInt(subtitle.Height * ratio))
+        Dim area As Rectangle = PreviewTests.OnFlyer(main, subtitle.Bounds)
         Dim middle As New Point(area.Left + area.Width \ 2, area.Top + area.Height \ 2)
         Using flyer As New Bitmap(Application.StartupPath & "/CurrentFlyer/Flyer.bmp")
             For Each outside As Integer In {4, 14}

@@ -91,6 +91,14 @@ Public Class EditTests
         main.TextBoxKeyPress(editor, New KeyPressEventArgs(ChrW(13)))
         Assert.Equal("Sunday only", subtitle.Text)
         Assert.Null(main.PicEnterData.Controls("Text1"))
+        ' Typing goes on until a click elsewhere takes the focus: the last key typed is kept too.
+        main.DynaDblClick(subtitle, EventArgs.Empty)
+        editor = main.PicEnterData.Controls("Text1")
+        main.TextBoxKeyPress(editor, New KeyPressEventArgs("s"c))
+        editor.Text = "Sunday only!"
+        main.TextBoxLostFocus(editor, EventArgs.Empty)
+        Assert.Equal("Sunday only!", subtitle.Text)
+        Assert.Null(main.PicEnterData.Controls("Text1"))
     End Sub
 
     <Fact>
@@ -112,6 +120,48 @@ Public Class EditTests
         main.SlideAngle.Value = 45
         Assert.Equal("45", logo.AccessibleDescription)
         Assert.InRange(logo.Image.Width, 190, 192)
+    End Sub
+
+    ''' <summary>Turns the picked label with the slider to angle and lets it paint.</summary>
+    Private Shared Sub Turn(ByVal main As frmMain, ByVal label As Control, ByVal angle As Integer)
+        main.DynaClick(label, EventArgs.Empty)
+        CallPrivate(main, "SlideAngle_Scroll", main.SlideAngle, EventArgs.Empty)
+        main.SlideAngle.Value = angle
+        Pump(300)
+    End Sub
+
+    <Fact>
+    Public Sub LabelTurnedBackToZeroReturnsToItsPlace()
+        If RanInProgramFolder(Me) Then Return
+        Dim main As frmMain = LayoutTests.ToEnterData("Sale.jpg")
+        Click(main.btnAddtext)
+        Dim tall As Control = main.PicEnterData.Controls("label3")
+        tall.Text = "I"
+        tall.Font = New Font("Arial", 48)
+        tall.Location = New Point(300, 400)
+        Pump(200)
+        Assert.True(tall.Height > tall.Width)
+        Dim title As Control = main.PicEnterData.Controls("label1")
+        For Each label As Control In {title, tall}
+            Dim place As Point = label.Location
+            For Each round As Integer In {1, 2}
+                Turn(main, label, 45)
+                Assert.Equal(label.Width, label.Height)
+                Turn(main, label, 0)
+                Assert.Equal(place, label.Location)
+            Next
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub ClickOnTheCanvasTurnsThePickedObjectUpToTheSlidersEnd()
+        If RanInProgramFolder(Me) Then Return
+        Dim main As frmMain = LayoutTests.ToEnterData("Sale.jpg")
+        Turn(main, main.PicEnterData.Controls("label1"), main.SlideAngle.Maximum - 1)
+        CallPrivate(main, "PicEnterData_Click", main.PicEnterData, EventArgs.Empty)
+        CallPrivate(main, "PicEnterData_Click", main.PicEnterData, EventArgs.Empty)
+        Assert.Equal(main.SlideAngle.Maximum, main.SlideAngle.Value)
+        Assert.Equal(CStr(main.SlideAngle.Maximum), main.PicEnterData.Controls("label1").AccessibleDescription)
     End Sub
 
     <Fact>

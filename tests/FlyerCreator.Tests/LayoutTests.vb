@@ -113,17 +113,45 @@ Public Class LayoutTests
                          Dim messages As List(Of String) = SaveAs(main, "My Test", "Yes")
                          Assert.Contains(messages, Function(m) m.Contains("Already Exist"))
                          Assert.Equal("3", Query("select count(*) from tblLayoutObjects where LayoutPath = '/Layouts/Business/My Test.jpg'"))
+                         ' Save again, then Cancel: nothing more is written.
+                         Answering(Sub(window) Press(window, "Cancel"), Sub() Click(main.btnSave))
+                         Assert.Equal("3", Query("select count(*) from tblLayoutObjects where LayoutPath = '/Layouts/Business/My Test.jpg'"))
                      End Sub)
     End Sub
 
     <Fact>
-    Public Sub NameWithReservedCharacterIsRefusedAndNothingWritten()
+    Public Sub NameWithReservedCharacterOrBlankIsRefusedAndNothingWritten()
         If RanInProgramFolder(Me) Then Return
         Dim main As frmMain = ToEnterData("Sale.jpg")
         Dim rows As String = Query("select count(*) from tblLayoutObjects")
         Dim messages As List(Of String) = SaveAs(main, "a:b", "No")
         Assert.Contains(messages, Function(m) m.Contains("cannot contain"))
+        messages = SaveAs(main, "  ", "No")
+        Assert.Contains(messages, Function(m) m.Contains("Enter a name"))
         Assert.Equal(rows, Query("select count(*) from tblLayoutObjects"))
         Assert.Empty(Directory.GetFiles(Application.StartupPath & "/Layouts/Business", "a*"))
+        Assert.Empty(Directory.GetFiles(Application.StartupPath & "/Layouts/Business", " *"))
+    End Sub
+
+    <Fact>
+    Public Sub PictureWithAnApostropheInItsPathLoadsAndOneWithoutAPathIsSaved()
+        If RanInProgramFolder(Me) Then Return
+        Dim picture As String = Path.Combine(Path.GetTempPath(), "Joe's logo.jpg")
+        File.Copy(Application.StartupPath & "/Pictures/Logo.jpg", picture, True)
+        SavingMyTest(Sub()
+                         Query("update tblLayoutObjects set ObjImagePath = '" & picture.Replace("'", "''") & "' where LayoutPath = '/Layouts/Business/Sale.jpg' and ObjName = 'pictureBox1'")
+                         Dim main As frmMain = ToEnterData("Sale.jpg")
+                         Dim logo As PictureBox = CType(main.PicEnterData.Controls("pictureBox1"), PictureBox)
+                         Assert.Equal(picture, logo.ImageLocation)
+                         Assert.Equal(New Size(128, 128), logo.Image.Size)
+                         Assert.Contains("Logo <<Picture>>", main.CmbProperties.Items.Cast(Of Object).Select(Function(o) o.ToString()))
+                         ' A picture whose path is cleared in the property grid is saved with the rest.
+                         main.DynaClick(logo, EventArgs.Empty)
+                         System.ComponentModel.TypeDescriptor.GetProperties(main.PropertyGrd.SelectedObject)("ImageLocation").SetValue(main.PropertyGrd.SelectedObject, Nothing)
+                         Assert.Null(logo.ImageLocation)
+                         SaveAs(main, "My Test", "Yes")
+                         Assert.Equal("3", Query("select count(*) from tblLayoutObjects where LayoutPath = '/Layouts/Business/My Test.jpg'"))
+                     End Sub)
+        File.Delete(picture)
     End Sub
 End Class

@@ -14,6 +14,49 @@ Public Class PreviewTests
         Return main
     End Function
 
+    ''' <summary>A place on the portrait canvas of step 3 in the 612x792 flyer, mapped as the merge maps it.</summary>
+    Friend Shared Function OnFlyer(ByVal main As frmMain, ByVal place As Rectangle) As Rectangle
+        Dim shown As Long = CLng((main.PicEnterData.Height - 2) / (792 / 612))
+        Dim ratio As Double = 612 / shown
+        Return New Rectangle(CInt((place.Left - CLng((main.PicEnterData.Width - shown) / 2)) * ratio), CInt(place.Top * ratio), CInt(place.Width * ratio), CInt(place.Height * ratio))
+    End Function
+
+    ''' <summary>The smallest rectangle that holds the flyer's dark (text) pixels.</summary>
+    Private Shared Function DarkArea() As Rectangle
+        Dim left As Integer = Integer.MaxValue, top As Integer = Integer.MaxValue, right As Integer = -1, bottom As Integer = -1
+        Using flyer As New Bitmap(Application.StartupPath & "/CurrentFlyer/Flyer.bmp")
+            For y As Integer = 0 To flyer.Height - 1
+                For x As Integer = 0 To flyer.Width - 1
+                    If flyer.GetPixel(x, y).GetBrightness() < 0.3 Then
+                        left = Math.Min(left, x) : right = Math.Max(right, x)
+                        top = Math.Min(top, y) : bottom = Math.Max(bottom, y)
+                    End If
+                Next
+            Next
+        End Using
+        Return Rectangle.FromLTRB(left, top, right + 1, bottom + 1)
+    End Function
+
+    <Fact>
+    Public Sub TurnedLabelIsMergedAtItsOwnSizeAndLeavesNoCopyBehind()
+        If RanInProgramFolder(Me) Then Return
+        Dim main As frmMain = ToPreview("Sale.jpg")
+        Dim upright As Rectangle = DarkArea()
+        Click(main.btnBack)
+        Dim subtitle As Control = main.PicEnterData.Controls("label2")
+        main.DynaClick(subtitle, EventArgs.Empty)
+        CallPrivate(main, "SlideAngle_Scroll", main.SlideAngle, EventArgs.Empty)
+        main.SlideAngle.Value = 180
+        Pump(300)
+        Click(main.btnNext)
+        CallPrivate(main, "MergeTemplate")
+        Dim turned As Rectangle = DarkArea()
+        Assert.InRange(turned.Height, upright.Height - 3, upright.Height + 3)
+        Assert.InRange(turned.Width, upright.Width - 3, upright.Width + 3)
+        Click(main.btnBack)
+        Assert.Equal(3, main.PicEnterData.Controls.Count)
+    End Sub
+
     ''' <summary>Save on step 4, answering the save dialog with the file.</summary>
     Private Shared Sub SaveFlyer(ByVal main As frmMain, ByVal file As String)
         Answering(Sub(dialog) ChooseFile(dialog, file), Sub() Click(main.btnSave))
@@ -28,6 +71,10 @@ Public Class PreviewTests
         Assert.Equal(New Size(612, 792), main.CrystalReportViewer1.GetPage().Size)
         Assert.False(File.Exists(Application.StartupPath & "/CurrentFlyer/Flyer.jpg"))
         Assert.False(main.btnPrint.Enabled)
+        ' The merge drew on a copy: the canvas still shows the bare background where the logo is.
+        Dim logo As Rectangle = OnFlyer(main, main.PicEnterData.Controls("pictureBox1").Bounds)
+        Dim canvas As Bitmap = CType(main.PicEnterData.BackgroundImage, Bitmap)
+        Assert.Equal(Color.White.ToArgb(), canvas.GetPixel(logo.Left + logo.Width \ 2, logo.Top + logo.Height \ 2).ToArgb())
         Click(main.btnBack)
         Click(main.btnBack)
         Click(main.btnBack)

@@ -68,6 +68,23 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub QuickCategoryChangesListTheLastCategoryOnce()
+        If RanInProgramFolder(Me) Then Return
+        Dim main As frmMain = StartMain()
+        ToBackgrounds(main, "Sale.jpg")
+        For Each category As String In {"< Show All >", "Plain", "< Show All >", "Plain"}
+            main.lstBackgroundCategory.SelectedItem = category
+        Next
+        For Each category As String In {"< Show All >", "Simple", "< Show All >", "Simple"}
+            main.lstBorderCategory.SelectedItem = category
+        Next
+        Pump()
+        Assert.Equal({"None", "Sky(P).jpg"}, Texts(main.lvBackgrounds))
+        Assert.Equal({"None", "Violet(P).gif"}, Texts(main.lvBorders))
+        Assert.Equal(2, main.ilBorders.Images.Count)
+    End Sub
+
+    <Fact>
     Public Sub LandscapeLayoutListsLandscapePicturesOnly()
         If RanInProgramFolder(Me) Then Return
         Dim main As frmMain = StartMain()
