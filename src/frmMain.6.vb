@@ -476,9 +476,9 @@ Partial Public Class frmMain
                 If SaveFileDialog1.FileName <> "" Then
                     SaveFileDialog1.OverwritePrompt = True
                     SaveFileDialog1.AddExtension = True
-                    ' The extension is compared as written, so only lower-case ".pdf", ".jpg",
-                    ' ".gif", ".bmp" and ".tiff" produce output.
-                    Dim ext As String = My.Computer.FileSystem.GetFileInfo(SaveFileDialog1.FileName).Extension
+                    ' The extension is compared in lower case, so ".PDF" and ".pdf", ".JPG" and
+                    ' ".jpg" and so on produce the same output.
+                    Dim ext As String = LCase(My.Computer.FileSystem.GetFileInfo(SaveFileDialog1.FileName).Extension)
                     If ext = ".pdf" Then
                         ' The PDF comes from CurrentFlyer/Flyer.bmp, not from m_OrigImage: the
                         ' bitmap goes into a one-row dataset that the Crystal report binds to.

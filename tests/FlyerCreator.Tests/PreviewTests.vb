@@ -123,6 +123,11 @@ Public Class PreviewTests
                 IO.File.Delete(file)
             End Try
         Next
+        ' An extension typed in capitals is saved all the same.
+        Dim capitals As String = Path.Combine(Path.GetTempPath(), "FLYER-TEST.BMP")
+        SaveFlyer(main, capitals)
+        Assert.True(File.Exists(capitals))
+        File.Delete(capitals)
     End Sub
 
     <Fact>
