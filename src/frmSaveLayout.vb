@@ -13,7 +13,8 @@ Imports System.IO
 Public Class frmSaveLayout
     ''' <summary>
     ''' Relative layout path handed back to frmMain, such as "/Layouts/Sale/Spring.jpg" for folder
-    ''' Sale and name Spring. Nothing means the user declined to overwrite.
+    ''' Sale and name Spring. Nothing means the user declined to overwrite, or the old rows could
+    ''' not be deleted.
     ''' </summary>
     Dim strLPath As String
 
