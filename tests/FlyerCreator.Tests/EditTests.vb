@@ -101,15 +101,20 @@ Public Class EditTests
         Assert.Null(main.PicEnterData.Controls("Text1"))
     End Sub
 
+    ''' <summary>Turns the picked label with the slider to angle and lets it paint.</summary>
+    Friend Shared Sub Turn(ByVal main As frmMain, ByVal label As Control, ByVal angle As Integer)
+        main.DynaClick(label, EventArgs.Empty)
+        CallPrivate(main, "SlideAngle_Scroll", main.SlideAngle, EventArgs.Empty)
+        main.SlideAngle.Value = angle
+        Pump(300)
+    End Sub
+
     <Fact>
     Public Sub SliderTurnsThePickedLabelAndPicture()
         If RanInProgramFolder(Me) Then Return
         Dim main As frmMain = LayoutTests.ToEnterData("Sale.jpg")
         Dim title As Control = main.PicEnterData.Controls("label1")
-        main.DynaClick(title, EventArgs.Empty)
-        CallPrivate(main, "SlideAngle_Scroll", main.SlideAngle, EventArgs.Empty)
-        main.SlideAngle.Value = 45
-        Pump(300)
+        Turn(main, title, 45)
         Assert.Equal("45", title.AccessibleDescription)
         Assert.Equal("BIG SALE", title.Tag)
         Assert.Equal(title.Width, title.Height)
@@ -120,14 +125,6 @@ Public Class EditTests
         main.SlideAngle.Value = 45
         Assert.Equal("45", logo.AccessibleDescription)
         Assert.InRange(logo.Image.Width, 190, 192)
-    End Sub
-
-    ''' <summary>Turns the picked label with the slider to angle and lets it paint.</summary>
-    Private Shared Sub Turn(ByVal main As frmMain, ByVal label As Control, ByVal angle As Integer)
-        main.DynaClick(label, EventArgs.Empty)
-        CallPrivate(main, "SlideAngle_Scroll", main.SlideAngle, EventArgs.Empty)
-        main.SlideAngle.Value = angle
-        Pump(300)
     End Sub
 
     <Fact>

@@ -43,11 +43,7 @@ Public Class PreviewTests
         Dim main As frmMain = ToPreview("Sale.jpg")
         Dim upright As Rectangle = DarkArea()
         Click(main.btnBack)
-        Dim subtitle As Control = main.PicEnterData.Controls("label2")
-        main.DynaClick(subtitle, EventArgs.Empty)
-        CallPrivate(main, "SlideAngle_Scroll", main.SlideAngle, EventArgs.Empty)
-        main.SlideAngle.Value = 180
-        Pump(300)
+        EditTests.Turn(main, main.PicEnterData.Controls("label2"), 180)
         Click(main.btnNext)
         CallPrivate(main, "MergeTemplate")
         Dim turned As Rectangle = DarkArea()
