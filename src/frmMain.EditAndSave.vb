@@ -330,7 +330,7 @@ Partial Public Class frmMain
 
         End If
         Dim ctlTextBox() As Control = PicEnterData.Controls.Find("Text1", True)
-        If Asc(e.KeyChar) = 13 Or Asc(e.KeyChar) = 27 Then
+        If Asc(e.KeyChar) = Keys.Enter Or Asc(e.KeyChar) = Keys.Escape Then
             If ctlTextBox.Length > 0 Then
                 Dim strNewText As String = ctlTextBox(0).Text
                 strCurrentLabelName.Text = strNewText

@@ -281,12 +281,10 @@ Public Class frmShaddingEffects
     ''' form as if by its caption.
     ''' </summary>
     Private Sub frmShaddingEffects_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
-        Dim Button As Short = e.Button \ &H100000
-        Dim shift As Short = Control.ModifierKeys \ &H10000
-        Dim r As Integer
+        Dim Button As Short = e.Button \ MouseButtons.Left
         If Button = 1 Then
             Call ReleaseCapture()
-            r = SendMessage(Me.Handle.ToInt32, WM_NCLBUTTONDOWN, HTCAPTION, 0)
+            SendMessage(Me.Handle.ToInt32, WM_NCLBUTTONDOWN, HTCAPTION, 0)
         End If
     End Sub
 End Class
