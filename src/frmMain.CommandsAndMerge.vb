@@ -18,10 +18,10 @@ Partial Public Class frmMain
 
         If strLabels.Length > 0 Then
             Me.CreateTextControl("labelNew" + lblCount.ToString, "Text", 0, 0, 20, 15, 12, "Arial", 0, System.Drawing.Color.Black.Name, "Transparent", "", 0, "", False, "Text", 0.0, 32, True)
-            lbl.Name() = "labelNew" + CStr(lblCount - 1)
+            lbl.Name = "labelNew" + CStr(lblCount - 1)
         Else
             Me.CreateTextControl("label" + lblCount.ToString, "Text", 0, 0, 20, 15, 12, "Arial", 0, System.Drawing.Color.Black.Name, "Transparent", "", 0, "", False, "Text", 0.0, 32, True)
-            lbl.Name() = "label" + CStr(lblCount - 1)
+            lbl.Name = "label" + CStr(lblCount - 1)
         End If
         ' DynaClick gets a fresh Label that has no parent and carries only the name of the control
         ' just created, so the name is the only information it receives.
@@ -38,10 +38,10 @@ Partial Public Class frmMain
             ' Puts the new picture's name into the combo. For example, if picCount was 3 before
             ' the call and has advanced to 4, the text becomes "pictureBoxNew3" or "pictureBox3",
             ' matching the name just passed in.
-            CmbProperties.Text = "pictureBoxNew" + CStr(CInt(picCount) - 1)
+            CmbProperties.Text = "pictureBoxNew" + CStr(picCount - 1)
         Else
             CreateTextControl("pictureBox" + CStr(picCount), "pictureBox" + CStr(picCount), 0, 0, 135, 135, 12, "Arial", 0, "", "Blue", "", 0, "1", False, "Picture", 0.0, "", True)
-            CmbProperties.Text = "pictureBox" + CStr(CInt(picCount) - 1)
+            CmbProperties.Text = "pictureBox" + CStr(picCount - 1)
         End If
 
     End Sub
@@ -57,7 +57,7 @@ Partial Public Class frmMain
 
             ' Three guards run in turn: an empty combo, a zero index (no selection) and an index
             ' past the end of the collection each end the handler before anything is removed.
-            If lCurrentIndex = CType(0, Long) Then
+            If lCurrentIndex = 0 Then
                 MsgBox("Select Some Control to Delete", MsgBoxStyle.Information, "PRIVIVEX Flyer Creator")
                 Exit Sub
             End If
@@ -200,7 +200,7 @@ Partial Public Class frmMain
         ' The angle is negated so that, with screen Y pointing down, a positive slider value turns
         ' the image clockwise. At 90 degrees the upper-right corner (68,-68) maps to (68,68),
         ' which is lower right.
-        Dim theta As Single = Single.Parse(CStr(-SlideAngle)) * Math.PI / 180.0
+        Dim theta As Single = -SlideAngle * Math.PI / 180.0
         sin_theta = Math.Sin(theta)
         cos_theta = Math.Cos(theta)
 
@@ -274,16 +274,16 @@ Partial Public Class frmMain
         ' about 3.61.
         If Me.PicEnterData.BackgroundImage.Height > Me.PicEnterData.BackgroundImage.Width Then
             h = Me.PicEnterData.Height - 2
-            h1 = CDbl(Me.PicEnterData.BackgroundImage.Height / Me.PicEnterData.BackgroundImage.Width)
+            h1 = Me.PicEnterData.BackgroundImage.Height / Me.PicEnterData.BackgroundImage.Width
             w = CLng(h / h1)
             w1 = CLng((Me.PicEnterData.Width - w) / 2)
-            ratio = CDbl(Me.PicEnterData.BackgroundImage.Width / w)
+            ratio = Me.PicEnterData.BackgroundImage.Width / w
         ElseIf Me.PicEnterData.BackgroundImage.Height <= Me.PicEnterData.BackgroundImage.Width Then
             w = Me.PicEnterData.Width - 2
-            h1 = CDbl(Me.PicEnterData.BackgroundImage.Width / Me.PicEnterData.BackgroundImage.Height)
+            h1 = Me.PicEnterData.BackgroundImage.Width / Me.PicEnterData.BackgroundImage.Height
             h = CLng(w / h1)
             h2 = CLng((Me.PicEnterData.Height - h) / 2)
-            ratio = CDbl(Me.PicEnterData.BackgroundImage.Height / h)
+            ratio = Me.PicEnterData.BackgroundImage.Height / h
         End If
 
         ' Walks the Controls collection from the last index to the first. Index 0 is frontmost, so
@@ -298,7 +298,7 @@ Partial Public Class frmMain
                     Continue For
                 Else
                     Dim obj2 As Label = New Label
-                    Dim LblTemp As Label = New Label
+                    Dim LblTemp As Label
                     LblTemp = ctrl
                     obj2.Parent = PicBackImage
                     obj2.Text = ctrl.Text
@@ -376,17 +376,12 @@ Partial Public Class frmMain
                             ShadeBr = New SolidBrush(System.Drawing.Color.FromName(ctrl.BackColor.Name))
                         End If
 
-                        Dim zoom As Single
-                        zoom = CSng(ratio)
                         ' The label's own font size: the bitmap has the label's screen size, and
                         ' stretching it into ORect below does the scaling.
                         Dim TextFont As New System.Drawing.Font(ctrl.Font.FontFamily, ctrl.Font.Size, ctrl.Font.Style)
                         ' The drawn text comes from Tag, not Text, so Tag must hold the label's
                         ' content.
                         gOldGraph.DrawString(CStr(ctrl.Tag), TextFont, TextBrush, 0, 0, TextFormat)
-
-                        Dim bmTemp As Image
-                        bmTemp = CType(bmImage, Image)
 
                         ' The cast does not copy, so this drawing lands on the same Bitmap object
                         ' that was read from PicEnterData.BackgroundImage.
@@ -400,7 +395,7 @@ Partial Public Class frmMain
                         End If
 
 
-                        ImgGrp.DrawImage(bmTemp, ORect)
+                        ImgGrp.DrawImage(bmImage, ORect)
 
                         ImgGrp.Dispose()
                         m_OrigImage = bmDest1
@@ -438,11 +433,9 @@ Partial Public Class frmMain
                         obj2.DrawToBitmap(bmImage, obj2.ClientRectangle)
                         bmDest = CType(m_OrigImage, Bitmap)
 
-                        Dim bmTemp As Image
-                        bmTemp = CType(bmImage, Image)
                         Dim ImgGrp As Graphics = Graphics.FromImage(bmDest)
 
-                        ImgGrp.DrawImage(bmTemp, ORect)
+                        ImgGrp.DrawImage(bmImage, ORect)
                         ImgGrp.Dispose()
                         m_OrigImage = bmDest
                         obj2.Dispose()
@@ -450,13 +443,11 @@ Partial Public Class frmMain
 
                 End If
             ElseIf ctrl.GetType.Name = "PictureBox" Then
-                Dim PicControl As PictureBox = New PictureBox
-                Dim PicTemp As PictureBox = New PictureBox
+                Dim PicTemp As PictureBox
                 PicTemp = ctrl
                 ' A picture box without an image adds nothing to the merge.
                 If PicTemp.Image Is Nothing Then
                 Else
-                    Dim PicImage As Image = PicTemp.Image
                     Dim bmDest As Bitmap = CType(m_OrigImage, Bitmap)
                     ' The cast requires that the picture's image actually be a Bitmap.
                     Dim bmTemp As Bitmap = CType(PicTemp.Image, Bitmap)

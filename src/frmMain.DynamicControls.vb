@@ -100,11 +100,9 @@ Partial Public Class frmMain
                         ' the naming convention decides whether a control is treated as text or
                         ' picture.
                         If ctlDynamic.Name.ToLower.StartsWith("l") Then
-                            ctlLabel = New Label
                             ctlLabel = ctlDynamic
                             ctlLabel.BorderStyle = BorderStyle.FixedSingle
                         ElseIf ctlDynamic.Name.ToLower.StartsWith("p") Then
-                            ctlPicture = New PictureBox
                             ctlPicture = ctlDynamic
                             ctlPicture.BorderStyle = BorderStyle.FixedSingle
                             pSelectedImage = ctlPicture.Image
@@ -112,10 +110,10 @@ Partial Public Class frmMain
                         bExists = True
                         ' The selected control is wrapped so the grid edits the live control but
                         ' shows only the properties in propertyNames.
-                        Me.PropertyGrd.SelectedObject = ObjectWrapperFactory.CreateWrapperWithVisibleProperties(CType(ctlDynamic, Object), CType(propertyNames, String())).Wrapper
+                        Me.PropertyGrd.SelectedObject = ObjectWrapperFactory.CreateWrapperWithVisibleProperties(ctlDynamic, propertyNames).Wrapper
                     Else
                         If ctlDynamic.Name.ToLower.StartsWith("l") Then
-                            Dim otLabel As New Label
+                            Dim otLabel As Label
                             If ctlDynamic.GetType.Name = "Label" Then
                                 otLabel = CType(ctlDynamic, Label)
                                 otLabel.BorderStyle = BorderStyle.None
@@ -202,7 +200,7 @@ Partial Public Class frmMain
                     ' stay in step for index lookups.
                     strControlNames.Add(ObjName, Nothing, Nothing, Nothing) ' Maintain the Object Reference Collection With CmbProperties list Index
                     lIndexCount = lIndexCount + 1
-                    Me.PropertyGrd.SelectedObject = ObjectWrapperFactory.CreateWrapperWithVisibleProperties(CType(objLabel, Object), CType(propertyNames, String())).Wrapper
+                    Me.PropertyGrd.SelectedObject = ObjectWrapperFactory.CreateWrapperWithVisibleProperties(objLabel, propertyNames).Wrapper
                     AddHandler objLabel.MouseMove, AddressOf Dynamic_Button
                     AddHandler objLabel.MouseDown, AddressOf DynaMouse_Down
                     AddHandler objLabel.MouseUp, AddressOf DynaMouse_UP
@@ -268,7 +266,7 @@ Partial Public Class frmMain
                     CmbProperties.Items.Add(objPicture.AccessibleName & " <<Picture>>")
                     strControlNames.Add(ObjName, Nothing, Nothing, Nothing) 'Maintain the Object reference Collection with CmbProperties list Index
                     lIndexCount = lIndexCount + 1
-                    Me.PropertyGrd.SelectedObject = ObjectWrapperFactory.CreateWrapperWithVisibleProperties(CType(objPicture, Object), CType(propertyNames, String())).Wrapper
+                    Me.PropertyGrd.SelectedObject = ObjectWrapperFactory.CreateWrapperWithVisibleProperties(objPicture, propertyNames).Wrapper
                     AddHandler objPicture.MouseMove, AddressOf Dynamic_Button
                     AddHandler objPicture.MouseDown, AddressOf DynaMouse_Down
                     AddHandler objPicture.MouseUp, AddressOf DynaMouse_UP
@@ -374,9 +372,9 @@ Partial Public Class frmMain
         Dim Name As String = Nothing
         If bdblClick = True Then Exit Sub
         If sender.GetType.ToString.Contains("PictureBox") Then
-            Name = (CType(sender, PictureBox)).Name
+            Name = CType(sender, PictureBox).Name
         ElseIf sender.GetType.ToString.Contains("Label") Then
-            Name = (CType(sender, Label)).Name
+            Name = CType(sender, Label).Name
         End If
         Dim ctlDynamic As Control
         For Each ctlDynamic In Me.PicEnterData.Controls
@@ -465,9 +463,9 @@ Partial Public Class frmMain
     Public Sub DynaMouse_Down(ByVal sender As Object, ByVal e As MouseEventArgs)
         Dim Name As String = Nothing
         If sender.GetType.ToString.Contains("PictureBox") Then
-            Name = (CType(sender, PictureBox)).Name
+            Name = CType(sender, PictureBox).Name
         ElseIf sender.GetType.ToString.Contains("Label") Then
-            Name = (CType(sender, Label)).Name
+            Name = CType(sender, Label).Name
         End If
         Dim ctlDynamic As Control
         For Each ctlDynamic In Me.PicEnterData.Controls
@@ -515,9 +513,9 @@ Partial Public Class frmMain
     Public Sub DynaMouse_UP(ByVal sender As Object, ByVal e As MouseEventArgs)
         Dim Name As String = Nothing
         If sender.GetType.ToString.Contains("PictureBox") Then
-            Name = (CType(sender, PictureBox)).Name
+            Name = CType(sender, PictureBox).Name
         ElseIf sender.GetType.ToString.Contains("Label") Then
-            Name = (CType(sender, Label)).Name
+            Name = CType(sender, Label).Name
         End If
         Dim ctlDynamic As Control
         For Each ctlDynamic In Me.PicEnterData.Controls

@@ -24,8 +24,7 @@ Partial Public Class frmMain
         ' instead of losing it.
         Dim ctlTextBox() As Control = PicEnterData.Controls.Find("Text1", True)
         If ctlTextBox.Length > 0 Then
-            Dim strNewText As String = ctlTextBox(0).Text
-            strCurrentLabelName.Text = strNewText
+            strCurrentLabelName.Text = ctlTextBox(0).Text
             strCurrentLabelName.BringToFront()
             PicEnterData.Controls.Remove(ctlTextBox(0))
         End If
@@ -49,7 +48,7 @@ Partial Public Class frmMain
                 ' lie within SlideAngle's Minimum..Maximum, or this assignment throws.
                 SlideAngle.Value = CType(ctl.AccessibleDescription, Long)
                 If ctl.GetType.Name = "Label" Then
-                    Dim ctlLabel As New Label
+                    Dim ctlLabel As Label
                     ctlLabel = CType(ctl, Label)
                     ctlLabel.BorderStyle = BorderStyle.FixedSingle
                     controlTOP = ctlLabel.Top
@@ -90,7 +89,7 @@ Partial Public Class frmMain
                         End If
                     Next
                 ElseIf ctl.GetType.Name = "PictureBox" Then
-                    Dim ctlPicture As New PictureBox
+                    Dim ctlPicture As PictureBox
                     ctlPicture = CType(ctl, PictureBox)
                     pSelectedImage = ctlPicture.Image
                     ctlPicture.BorderStyle = BorderStyle.FixedSingle
@@ -124,12 +123,12 @@ Partial Public Class frmMain
                 ' Every control that is not the clicked one loses its frame, so at most one
                 ' control shows a FixedSingle border.
                 If ctl.GetType.Name = "Label" Then
-                    Dim ctlLabel As New Label
+                    Dim ctlLabel As Label
                     ctlLabel = CType(ctl, Label)
                     ctlLabel.BorderStyle = BorderStyle.None
 
                 ElseIf ctl.GetType.Name = "PictureBox" Then
-                    Dim ctlPicture As New PictureBox
+                    Dim ctlPicture As PictureBox
                     ctlPicture = CType(ctl, PictureBox)
                     ctlPicture.BorderStyle = BorderStyle.None
                 End If
@@ -160,7 +159,7 @@ Partial Public Class frmMain
                 ShadSelectedControl = tempCtl(0)
                 btnBorder_Click(sender, e)
             Else
-                Dim tempCtl As New PictureBox
+                Dim tempCtl As PictureBox
                 tempCtl = CType(ctl(0), PictureBox)
                 OpenFileDialog1.Title = "Select Image File"
                 OpenFileDialog1.Filter = "All Graphic Files|*.jpg;*.bmp;*.gif|JPEG Files|*.jpg|Gif Files|*.gif|Bmp Files|*.bmp"
@@ -297,7 +296,6 @@ Partial Public Class frmMain
         Dim ctlArrayLabel() As Control = PicEnterData.Controls.Find(ControlName, True)
         If ctlArrayLabel.Length > 0 Then
             If ctlArrayLabel(0).Text <> "" Then
-                Dim lblCustom As Label = ctlArrayLabel(0)
                 ctlArrayLabel(0).Tag = ctlArrayLabel(0).Text
             End If
         End If
@@ -323,17 +321,10 @@ Partial Public Class frmMain
     ''' any other key copies the current editor text into the label straight away.
     ''' </summary>
     Public Sub TextBoxKeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs)
-        Dim strControlName As String
-        Dim lblTextBox As New Label
-        If sender.GetType().ToString().Contains("TextBox") = True Then
-            strControlName = CType(sender, TextBox).Name
-
-        End If
         Dim ctlTextBox() As Control = PicEnterData.Controls.Find("Text1", True)
         If Asc(e.KeyChar) = Keys.Enter Or Asc(e.KeyChar) = Keys.Escape Then
             If ctlTextBox.Length > 0 Then
-                Dim strNewText As String = ctlTextBox(0).Text
-                strCurrentLabelName.Text = strNewText
+                strCurrentLabelName.Text = ctlTextBox(0).Text
                 strCurrentLabelName.BringToFront()
                 PicEnterData.Controls.Remove(ctlTextBox(0))
             End If
@@ -350,8 +341,6 @@ Partial Public Class frmMain
     ''' before its key is typed in, so the last key reaches the label only here.
     ''' </summary>
     Public Sub TextBoxLostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
-
-        Dim lblTextBox As New Label
 
         Dim ctlTextBox() As Control = PicEnterData.Controls.Find("Text1", True)
         If ctlTextBox.Length > 0 Then
@@ -394,7 +383,6 @@ Partial Public Class frmMain
                     ' Each control is classified by the first letter of its name, ignoring case:
                     ' "p" is treated as a PictureBox and "l" as a Label.
                     For Each ctlClick In PicEnterData.Controls
-                        imgImage = New PictureBox
                         '--------------Save for Picture Boxes ---------------
                         If ctlClick.Name.ToLower.StartsWith("p") = True Then
                             imgImage = CType(ctlClick, PictureBox)
@@ -409,7 +397,6 @@ Partial Public Class frmMain
                             SizeMode = imgImage.SizeMode
                             strTextAlign = ""
                         ElseIf ctlClick.Name.ToLower.StartsWith("l") = True Then
-                            lblImage = New Label
                             lblImage = CType(ctlClick, Label)
                             strTextAlign = lblImage.TextAlign
                             ' Labels store "0" for image path, rotate angle and size mode.
@@ -445,7 +432,7 @@ Partial Public Class frmMain
                         ' OLE DB binds "?" placeholders by position, so this order must match the
                         ' column list: sequenceNo fills ObjRotateAngle and TabIndex fills
                         ' ObjSequenceNo.
-                        Dim values() As String = {Path, ctlClick.Name.ToString, ctlClick.Text, CStr(ctlClick.Location.X), CStr(ctlClick.Location.Y), CStr(ctlClick.Width), CStr(ctlClick.Height), CStr(ctlClick.Font.Size), ctlClick.Font.Name, CStr(ctlClick.Font.Style), ForeColor, BackColor, ImagePath, CStr(sequenceNo), SizeMode, CStr(Bring), CStr(ctlClick.TabIndex), ctlClick.AccessibleName, strTextAlign}
+                        Dim values() As String = {Path, ctlClick.Name, ctlClick.Text, CStr(ctlClick.Location.X), CStr(ctlClick.Location.Y), CStr(ctlClick.Width), CStr(ctlClick.Height), CStr(ctlClick.Font.Size), ctlClick.Font.Name, CStr(ctlClick.Font.Style), ForeColor, BackColor, ImagePath, CStr(sequenceNo), SizeMode, CStr(Bring), CStr(ctlClick.TabIndex), ctlClick.AccessibleName, strTextAlign}
                         For Each value As String In values
                             ' Nothing values, such as an unset ImageLocation or AccessibleName,
                             ' are sent as empty strings.

@@ -51,10 +51,6 @@ Partial Public Class frmMain
                     ' out of the merged image.
                     If tmpCntrl.Name.EndsWith("_TextShade") Or tmpCntrl.Name.EndsWith("_TextBorder") Then
 
-                        Dim lblAdd As New Label
-                        lblAdd = tmpCntrl
-
-
                         Dim DesFont As Font = tmpCntrl.Font
                         Dim ClientRect As Rectangle
                         If PicEnterData.BackgroundImage.Height > PicEnterData.BackgroundImage.Width Then ' if portarait
@@ -70,7 +66,7 @@ Partial Public Class frmMain
                             ' A copy label is built from the on-screen one so it can be rescaled
                             ' without touching the original.
                             Dim l1 As New Label
-                            Dim l2 As New Label
+                            Dim l2 As Label
                             l2 = tmpCntrl
                             l1.Parent = PicBackImage
                             l1.Text = tmpCntrl.Text
@@ -110,10 +106,8 @@ Partial Public Class frmMain
                             ' DirectCast fails unless the canvas really is a Bitmap. That
                             ' exception ends the whole merge through the outer Catch.
                             bm4 = DirectCast(m_OrigImage, Bitmap)
-                            Dim bm5 As Bitmap
-                            bm5 = bm2
                             g3 = Graphics.FromImage(bm4)
-                            g3.DrawImage(bm5, ClientRect)
+                            g3.DrawImage(bm2, ClientRect)
 
                             g3.Dispose()
                             m_OrigImage = bm4
@@ -124,7 +118,7 @@ Partial Public Class frmMain
                         Else
                             ' Border labels carry their border width, in pixels, in Tag.
                             Dim l1 As New Label
-                            Dim l2 As New Label
+                            Dim l2 As Label
                             l2 = tmpCntrl
                             l1.Parent = PicBackImage
                             l1.Text = tmpCntrl.Text
@@ -156,15 +150,13 @@ Partial Public Class frmMain
 
                             Dim g3 As Graphics
                             Dim bm4 As Bitmap
-                            Dim bm5 As Bitmap
                             bm4 = DirectCast(m_OrigImage, Bitmap)
-                            bm5 = bm2
                             g3 = Graphics.FromImage(bm4)
                             ' The rendered label is drawn grown by the Tag width on every side.
                             ' With Tag 3, a ClientRect of (300, 300, 120, 40) becomes (297, 297,
                             ' 126, 46). A Tag that is not numeric makes CInt throw and stops the
                             ' merge.
-                            g3.DrawImage(bm5, New Rectangle(ClientRect.Location.X - CInt(l1.Tag), ClientRect.Location.Y - CInt(l1.Tag), ClientRect.Width + 2 * CInt(l1.Tag), ClientRect.Height + 2 * CInt(l1.Tag)))
+                            g3.DrawImage(bm2, New Rectangle(ClientRect.Location.X - CInt(l1.Tag), ClientRect.Location.Y - CInt(l1.Tag), ClientRect.Width + 2 * CInt(l1.Tag), ClientRect.Height + 2 * CInt(l1.Tag)))
                             g3.Dispose()
                             m_OrigImage = bm4
                             l1.Dispose()
@@ -175,14 +167,12 @@ Partial Public Class frmMain
                     End If
 
                 ElseIf tmpCntrl.GetType.Name = "PictureBox" Then
-                    Dim pbPaste As New PictureBox
-                    Dim NewPicture As New PictureBox
+                    Dim pbPaste As PictureBox
                     pbPaste = tmpCntrl
                     ' A picture box without an image contributes nothing.
                     If pbPaste.Image Is Nothing Then
 
                     Else
-                        Dim PasteImage As Image = pbPaste.Image
                         Dim bm4 As Bitmap
                         bm4 = DirectCast(m_OrigImage, Bitmap)
                         Dim bm5 As Bitmap
@@ -273,28 +263,10 @@ Partial Public Class frmMain
             tmpCntrl = PicEnterData.Controls(index - 1)
             ' Unlike the full merge, every label is drawn here, whatever its name.
             If tmpCntrl.GetType.Name = "Label" Then
-                Dim lblAdd As New Label
+                Dim lblAdd As Label
                 lblAdd = tmpCntrl
 
-
-                Dim bm2 As New Bitmap(m_OrigImage, PicEnterData.BackgroundImage.Width, PicEnterData.BackgroundImage.Height)
-
                 Dim ClientRect As New Rectangle
-                Dim Lines() As String = tmpCntrl.Text.Split(CChar(vbCr))
-                Dim LinesMargin As Long = tmpCntrl.Height * 10 / 100
-                If Lines.Length = 0 Then
-                    LinesMargin = LinesMargin / 1
-                Else
-                    LinesMargin = LinesMargin / Lines.Length
-                End If
-
-                If PicEnterData.BackgroundImage.Height > PicEnterData.BackgroundImage.Width Then ' if portarait
-                    ClientRect = New Rectangle((tmpCntrl.Location.X - XStartPoint) * I + LinesMargin, tmpCntrl.Location.Y * I + LinesMargin, (tmpCntrl.Width - LinesMargin) * I, (tmpCntrl.Height - LinesMargin) * I)
-                Else
-                    ClientRect = New Rectangle(tmpCntrl.Location.X * I + LinesMargin, (tmpCntrl.Location.Y - YStartPoint) * I + LinesMargin, (tmpCntrl.Width - LinesMargin) * I, (tmpCntrl.Height - LinesMargin) * I)
-                End If
-
-                Dim bm3 As New Bitmap(m_OrigImage.Width, m_OrigImage.Height, PixelFormat.Format24bppRgb)
                 If PicEnterData.BackgroundImage.Height > PicEnterData.BackgroundImage.Width Then ' if portarait
                     ClientRect = New Rectangle((tmpCntrl.Location.X - XStartPoint) * I, tmpCntrl.Location.Y * I, tmpCntrl.Width * I, tmpCntrl.Height * I)
                 Else
@@ -312,9 +284,7 @@ Partial Public Class frmMain
                 Dim bm4 As New Bitmap(tmpCntrl.Width, tmpCntrl.Height)
 
                 Dim g2 As Graphics
-                Dim bm5 As Bitmap
-                bm5 = bm4
-                g2 = Graphics.FromImage(bm5)
+                g2 = Graphics.FromImage(bm4)
 
                 Dim sf As New StringFormat(StringFormatFlags.NoClip)
                 Dim ct As New Point
@@ -363,9 +333,7 @@ Partial Public Class frmMain
 
 
                 Dim g3 As Graphics
-                Dim bm3Orig As Bitmap
                 Dim bm4Orig As Bitmap
-                bm3Orig = bm4
                 bm4Orig = DirectCast(m_OrigImage, Bitmap)
 
 
@@ -375,7 +343,7 @@ Partial Public Class frmMain
                 If Not ColorBg.Color = Color.Transparent Then
                     g3.FillRectangle(ColorBg, ClientRect)
                 End If
-                g3.DrawImage(bm3Orig, ClientRect)
+                g3.DrawImage(bm4, ClientRect)
 
                 g3.Dispose()
                 g2.Dispose()
@@ -389,15 +357,13 @@ Partial Public Class frmMain
 
 
             ElseIf tmpCntrl.GetType.Name = "PictureBox" Then
-                    Dim pbPaste As New PictureBox
-                    Dim NewPicture As New PictureBox
+                    Dim pbPaste As PictureBox
                     pbPaste = tmpCntrl
                     ' A picture box without an image is skipped; otherwise its image is mapped and
                     ' stretched exactly as in MergePicOnBgImage.
                     If pbPaste.Image Is Nothing Then
 
                     Else
-                        Dim PasteImage As Image = pbPaste.Image
                         Dim bm4 As Bitmap
                         Dim bm5 As Bitmap
                         bm4 = DirectCast(m_OrigImage, Bitmap)
@@ -426,14 +392,6 @@ Partial Public Class frmMain
             End If
 
         Next i1
-
-        Dim NewRectBG As New RectangleF
-        Dim bm1Orig As Bitmap
-        Dim bmF As Bitmap
-        bmF = New Bitmap(m_OrigImage, m_OrigImage.Width, m_OrigImage.Height)
-
-        Dim Margin As Long = 2
-        Dim CmpX, CmpY As Long
 
         ' Orientation is read from the canvas, which is the placeholder page. A square page counts
         ' as portrait and sets FlagSuperImpose to True.
@@ -537,7 +495,6 @@ Partial Public Class frmMain
     ''' Once signed on, SignOff always runs in Finally.
     ''' </summary>
     Private Sub SendEmail()
-        Dim SendFlag As Boolean
         MAPISession1.SignOn()
 
         MAPIMessages1.SessionID = MAPISession1.SessionID
@@ -585,7 +542,7 @@ Partial Public Class frmMain
 
         Dim ControlToFind As Control() = Nothing
         Dim strControlName As String
-        Dim pbPaste As New PictureBox
+        Dim pbPaste As PictureBox
         If bImageRotate = True Then
             If lCurrentIndex > 0 Then
                 ' Collection indexing is 1-based, which matches the rule that 0 means no
@@ -601,7 +558,6 @@ Partial Public Class frmMain
                 ElseIf ControlToFind(0).GetType.Name = "Label" Then
                     ControlToFind(0).AccessibleDescription = CStr(SlideAngle.Value)
                     ControlToFind(0).Refresh()
-                    Dim lblAdd As Label = ControlToFind(0)
                 End If
             End If
         End If
@@ -638,7 +594,7 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub SetImagesAngle()
         Dim ctrl As Control
-        Dim pbPaste As New PictureBox
+        Dim pbPaste As PictureBox
         For Each ctrl In PicEnterData.Controls
             If ctrl.GetType.Name = "PictureBox" Then
                 pbPaste = ctrl
@@ -658,7 +614,7 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub PicEnterData_ControlAdded(ByVal sender As Object, _
                                           ByVal e As ControlEventArgs) Handles PicEnterData.ControlAdded
-        Dim pbPaste As New PictureBox
+        Dim pbPaste As PictureBox
         If e.Control.GetType.Name = "PictureBox" Then
             pbPaste = e.Control
             pSelectedImage = pbPaste.Image

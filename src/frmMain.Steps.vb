@@ -201,7 +201,7 @@ Partial Public Class frmMain
 
 
         '---Variable declaration statement!
-        Dim mergedImage As Image, MImg As Image, ex As Exception, bg As Image
+        Dim mergedImage As Image, ex As Exception, bg As Image
 
         'Determine the direction the user is moving, to the next or previous group. 
 
@@ -498,25 +498,20 @@ Partial Public Class frmMain
         '/////////////////////////////////////////////////
 
         Dim gr As Graphics
-        Dim back As Image
-        Dim fore As Image
         Dim combinedImage As Image
 
         Try
-            gr = Nothing
-            back = ImageBack
-            fore = ImageFore
-            combinedImage = New Bitmap(fore.Width, fore.Height)
+            combinedImage = New Bitmap(ImageFore.Width, ImageFore.Height)
             gr = Graphics.FromImage(combinedImage)
-            gr.DrawImageUnscaled(fore, 0, 0)
-            gr.DrawImageUnscaled(back, 0, 0)
+            gr.DrawImageUnscaled(ImageFore, 0, 0)
+            gr.DrawImageUnscaled(ImageBack, 0, 0)
 
             ' Graphics.Save only records the drawing state and returns it. The pixels are already
             ' on combinedImage, and nothing is written to disk.
             gr.Save()
             gr.Dispose()
-            back.Dispose()
-            fore.Dispose()
+            ImageBack.Dispose()
+            ImageFore.Dispose()
             Return combinedImage
 
 

@@ -196,8 +196,6 @@ Public Class frmShaddingEffects
     Private Sub btnTextShadeColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTextShadeColor.Click
         Dim clrShadeColor As New ColorDialog
         If clrShadeColor.ShowDialog() = DialogResult.OK Then btnTextShadeColor.BackColor = clrShadeColor.Color
-        Dim strShadeColor As String
-        strShadeColor = clrShadeColor.Color.ToString
     End Sub
     ''' <summary>
     ''' Builds a label describing the shadow, copying the owner's text, font, size and text
@@ -212,7 +210,7 @@ Public Class frmShaddingEffects
             Exit Sub
         End If
         Dim lblTextShade As New Label
-        Dim shadLabel As New Label
+        Dim shadLabel As Label
         Dim arrPicture() As Control
         ' A previous text shade of this owner is disposed and removed, so running again replaces
         ' it.
@@ -251,7 +249,7 @@ Public Class frmShaddingEffects
         ' ARGB hex string otherwise. An opaque custom colour such as "ff804020" is therefore sent
         ' as "128,64,32", and anything else is sent by its name.
         If btnTextShadeColor.BackColor.Name.StartsWith("ff") Then
-            shadowColor = CStr(CStr(btnTextShadeColor.BackColor.R) & "," & CStr(btnTextShadeColor.BackColor.G) & "," & CStr(btnTextShadeColor.BackColor.B))
+            shadowColor = CStr(btnTextShadeColor.BackColor.R) & "," & CStr(btnTextShadeColor.BackColor.G) & "," & CStr(btnTextShadeColor.BackColor.B)
         Else
             shadowColor = btnTextShadeColor.BackColor.Name
         End If
