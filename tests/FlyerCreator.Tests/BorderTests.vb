@@ -1,6 +1,6 @@
 Imports FlyerCreator
 
-''' <summary>Job 6: the border dialog puts a border round the picked picture or label.</summary>
+''' <summary>The border dialog puts a border round the picked picture or label.</summary>
 Public Class BorderTests
 
     ''' <summary>

@@ -1,7 +1,7 @@
 Imports System.ComponentModel
 Imports FlyerCreator
 
-''' <summary>Jobs 4 (editing) and 5: the objects on the Enter Data canvas and their shading.</summary>
+''' <summary>Editing the objects on the Enter Data canvas, and their shading.</summary>
 Public Class EditTests
 
     Private Shared Function Names(ByVal main As frmMain) As String()

@@ -1,6 +1,6 @@
 Imports FlyerCreator
 
-''' <summary>Jobs 4 (loading) and 7: a layout's objects come from Flyers.mdb, and Save as layout writes them.</summary>
+''' <summary>A layout's objects come from Flyers.mdb, and Save as layout writes them.</summary>
 Public Class LayoutTests
 
     Private Shared ReadOnly Database As String = Application.StartupPath & "/Flyers.mdb"

@@ -1,6 +1,6 @@
 Imports FlyerCreator
 
-''' <summary>Jobs 11, 12 and 13: mailing and uploading the flyer, and the registration window.</summary>
+''' <summary>Mailing and uploading the flyer, and the registration window.</summary>
 Public Class OutputTests
 
     Private Shared ReadOnly Outbox As String = Application.StartupPath & "/Outbox"

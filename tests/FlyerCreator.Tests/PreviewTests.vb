@@ -1,6 +1,6 @@
 Imports FlyerCreator
 
-''' <summary>Jobs 8, 9 and 10: the preview, saving the flyer and printing it.</summary>
+''' <summary>The preview, saving the flyer and printing it.</summary>
 Public Class PreviewTests
 
     ''' <summary>

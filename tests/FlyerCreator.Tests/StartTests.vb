@@ -1,6 +1,6 @@
 Imports FlyerCreator
 
-''' <summary>Jobs 1, 2, 3 and 14: the start, the layout and background steps, and the wizard's moves.</summary>
+''' <summary>The start, the layout and background steps, and the wizard's moves.</summary>
 Public Class StartTests
 
     Private Shared Function Items(ByVal list As ListBox) As String()
