@@ -28,7 +28,7 @@ Partial Public Class frmMain
         DynaClick(lbl, e)
     End Sub
 
-    Private Sub btnImage_Click_2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnImage.Click
+    Private Sub btnImage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnImage.Click
         Dim strPics() As Control
 
         strPics = PicEnterData.Controls.Find("pictureBox" + picCount.ToString, True)
@@ -50,7 +50,7 @@ Partial Public Class frmMain
     ''' Removes the selected item from the canvas, from the combo and from strControlNames, then
     ''' selects the last combo entry.
     ''' </summary>
-    Private Sub btnRemove_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRemove.Click
+    Private Sub btnRemove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRemove.Click
 
         If CmbProperties.Text <> "" Then
             Dim strControls() As Control
@@ -475,7 +475,7 @@ Partial Public Class frmMain
         ' earlier flyer.
         m_OrigImage.Save(Application.StartupPath & "/CurrentFlyer/Flyer.bmp", Imaging.ImageFormat.Bmp)
 
-        Dim jgpEncoder As ImageCodecInfo = GetEncoderInfo("image/jpeg")
+        Dim jpgEncoder As ImageCodecInfo = GetEncoderInfo("image/jpeg")
 
         ' Create an Encoder object for the Quality parameter category.
         Dim myEncoder As System.Drawing.Imaging.Encoder = System.Drawing.Imaging.Encoder.Quality
@@ -491,7 +491,7 @@ Partial Public Class frmMain
         ' There is a single parameter, JPEG quality, set to its maximum of 100.
         myEncoderParameters.Param(0) = myEncoderParameter
 
-        m_OrigImage.Save(Application.StartupPath & "/CurrentFlyer/Flyer.jpg", jgpEncoder, myEncoderParameters)
+        m_OrigImage.Save(Application.StartupPath & "/CurrentFlyer/Flyer.jpg", jpgEncoder, myEncoderParameters)
 
         lvLayouts.BackColor = Color.WhiteSmoke
 

@@ -76,7 +76,7 @@ Partial Public Class frmMain
         End While
         If conn.State = ConnectionState.Open Then conn.Close()
         ' After loading, the combo selects the first entry, which re-selects that object through
-        ' ComboBox1_SelectedIndexChanged.
+        ' CmbProperties_SelectedIndexChanged.
         If CmbProperties.Items.Count > 0 Then CmbProperties.SelectedIndex = 0
     End Sub
     ''' <summary>
@@ -293,7 +293,7 @@ Partial Public Class frmMain
     ''' placeholder arguments never create a control when the name already exists, because only the
     ''' selection branch runs.
     ''' </summary>
-    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles CmbProperties.SelectedIndexChanged
+    Private Sub CmbProperties_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles CmbProperties.SelectedIndexChanged
         If Not CmbProperties.Text = "" Then
             CreateTextControl(strControlNames(CmbProperties.SelectedIndex + 1), "", 0, 0, 10, 10, 12, "Arial", FontStyle.Regular, "", "", "", 0, "", False, "", 0, "", False)
         End If

@@ -24,8 +24,8 @@ Partial Public Class frmMain
         ' instead of losing it.
         Dim ctlTextBox() As Control = PicEnterData.Controls.Find("Text1", True)
         If ctlTextBox.Length > 0 Then
-            strCurrentLabelName.Text = ctlTextBox(0).Text
-            strCurrentLabelName.BringToFront()
+            EditedLabel.Text = ctlTextBox(0).Text
+            EditedLabel.BringToFront()
             PicEnterData.Controls.Remove(ctlTextBox(0))
         End If
         ' The sender type is tested by its type name; a sender that is neither type leaves
@@ -174,7 +174,7 @@ Partial Public Class frmMain
                     tempCtl.ImageLocation = OpenFileDialog1.FileName
                     SelectedImageLocation = OpenFileDialog1.FileName
                     tempCtl.BackColor = Color.Transparent
-                    ComboBox1_SelectedIndexChanged(sender, e)
+                    CmbProperties_SelectedIndexChanged(sender, e)
                 End If
             End If
             bdblClick = False
@@ -197,7 +197,7 @@ Partial Public Class frmMain
                 ' Adding the editor to PicEnterData below moves it out of the label and onto the
                 ' canvas, so the label's Left and Top place it exactly over the label.
                 ctlTextBox.Parent = ctl(0)
-                strCurrentLabelName = CType(ctl(0), Label)
+                EditedLabel = CType(ctl(0), Label)
                 ctlTextBox.Text = ctl(0).Tag
                 ' "Text1" is the fixed name that DynaClick, ResizeLabel, TextBoxKeyPress and
                 ' TextBoxLostFocus use to find the editor, so only one editor is expected at a
@@ -324,14 +324,14 @@ Partial Public Class frmMain
         Dim ctlTextBox() As Control = PicEnterData.Controls.Find("Text1", True)
         If Asc(e.KeyChar) = Keys.Enter Or Asc(e.KeyChar) = Keys.Escape Then
             If ctlTextBox.Length > 0 Then
-                strCurrentLabelName.Text = ctlTextBox(0).Text
-                strCurrentLabelName.BringToFront()
+                EditedLabel.Text = ctlTextBox(0).Text
+                EditedLabel.BringToFront()
                 PicEnterData.Controls.Remove(ctlTextBox(0))
             End If
 
         Else
             If ctlTextBox.Length > 0 Then
-                strCurrentLabelName.Text = ctlTextBox(0).Text
+                EditedLabel.Text = ctlTextBox(0).Text
             End If
         End If
 
@@ -344,7 +344,7 @@ Partial Public Class frmMain
 
         Dim ctlTextBox() As Control = PicEnterData.Controls.Find("Text1", True)
         If ctlTextBox.Length > 0 Then
-            strCurrentLabelName.Text = ctlTextBox(0).Text
+            EditedLabel.Text = ctlTextBox(0).Text
             PicEnterData.Controls.Remove(ctlTextBox(0))
         End If
     End Sub

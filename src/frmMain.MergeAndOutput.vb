@@ -18,21 +18,21 @@ Partial Public Class frmMain
             m_OrigImage = New Bitmap(PicEnterData.BackgroundImage)
             PicBackImage.SizeMode = PictureBoxSizeMode.AutoSize
 
-            Dim I, Multi As Double
+            Dim ratio, Multi As Double
             Dim ImageX, ImageY, XStartPoint, YStartPoint, CtrlCount As Long
             If PicEnterData.BackgroundImage.Height > PicEnterData.BackgroundImage.Width Then 'Portrait
                 ImageY = PicEnterData.Height - 2
                 Multi = PicEnterData.BackgroundImage.Height / PicEnterData.BackgroundImage.Width
                 ImageX = ImageY / Multi
                 XStartPoint = (PicEnterData.Width - ImageX) / 2
-                I = PicEnterData.BackgroundImage.Width / ImageX
+                ratio = PicEnterData.BackgroundImage.Width / ImageX
 
             ElseIf PicEnterData.BackgroundImage.Height <= PicEnterData.BackgroundImage.Width Then      'Landscape
                 ImageX = PicEnterData.Width - 2
                 Multi = PicEnterData.BackgroundImage.Width / PicEnterData.BackgroundImage.Height
                 ImageY = ImageX / Multi
                 YStartPoint = (PicEnterData.Height - ImageY) / 2
-                I = PicEnterData.BackgroundImage.Height / ImageY
+                ratio = PicEnterData.BackgroundImage.Height / ImageY
 
             End If
 
@@ -56,9 +56,9 @@ Partial Public Class frmMain
                         If PicEnterData.BackgroundImage.Height > PicEnterData.BackgroundImage.Width Then ' if portarait
                             ' Continuing the example, a label at (150, 100) sized 100x30 maps to
                             ' about (301, 301) with a size of 301x90 in image pixels.
-                            ClientRect = New Rectangle((tmpCntrl.Location.X - XStartPoint) * I, tmpCntrl.Location.Y * I, tmpCntrl.Width * I, tmpCntrl.Height * I)
+                            ClientRect = New Rectangle((tmpCntrl.Location.X - XStartPoint) * ratio, tmpCntrl.Location.Y * ratio, tmpCntrl.Width * ratio, tmpCntrl.Height * ratio)
                         Else
-                            ClientRect = New Rectangle(tmpCntrl.Location.X * I, (tmpCntrl.Location.Y - YStartPoint) * I, tmpCntrl.Width * I, tmpCntrl.Height * I)
+                            ClientRect = New Rectangle(tmpCntrl.Location.X * ratio, (tmpCntrl.Location.Y - YStartPoint) * ratio, tmpCntrl.Width * ratio, tmpCntrl.Height * ratio)
                         End If
 
                         If tmpCntrl.Name.EndsWith("_TextShade") Then
@@ -77,13 +77,13 @@ Partial Public Class frmMain
                             l1.ForeColor = tmpCntrl.ForeColor
                             l1.TextAlign = l2.TextAlign
                             If PicEnterData.BackgroundImage.Height > PicEnterData.BackgroundImage.Width Then ' if portarait
-                                ClientRect = New Rectangle((tmpCntrl.Location.X - XStartPoint) * I, tmpCntrl.Location.Y * I, tmpCntrl.Width * I, tmpCntrl.Height * I)
+                                ClientRect = New Rectangle((tmpCntrl.Location.X - XStartPoint) * ratio, tmpCntrl.Location.Y * ratio, tmpCntrl.Width * ratio, tmpCntrl.Height * ratio)
                             Else
-                                ClientRect = New Rectangle(tmpCntrl.Location.X * I, (tmpCntrl.Location.Y - YStartPoint) * I, tmpCntrl.Width * I, tmpCntrl.Height * I)
+                                ClientRect = New Rectangle(tmpCntrl.Location.X * ratio, (tmpCntrl.Location.Y - YStartPoint) * ratio, tmpCntrl.Width * ratio, tmpCntrl.Height * ratio)
                             End If
 
                             Dim SingleScale As Single
-                            SingleScale = CSng(I)
+                            SingleScale = CSng(ratio)
                             ' Scaling the font by the same factor keeps the text the same size
                             ' relative to the background as it appears on screen.
                             DesFont = New Font(l1.Font.Name, (l1.Font.Size * SingleScale), l1.Font.Style)
@@ -130,13 +130,13 @@ Partial Public Class frmMain
                             l1.Tag = tmpCntrl.Tag
                             l1.TextAlign = l2.TextAlign
                             If PicEnterData.BackgroundImage.Height > PicEnterData.BackgroundImage.Width Then ' if portarait
-                                ClientRect = New Rectangle((tmpCntrl.Location.X - XStartPoint) * I, tmpCntrl.Location.Y * I, tmpCntrl.Width * I, tmpCntrl.Height * I)
+                                ClientRect = New Rectangle((tmpCntrl.Location.X - XStartPoint) * ratio, tmpCntrl.Location.Y * ratio, tmpCntrl.Width * ratio, tmpCntrl.Height * ratio)
                             Else
-                                ClientRect = New Rectangle(tmpCntrl.Location.X * I, (tmpCntrl.Location.Y - YStartPoint) * I, tmpCntrl.Width * I, tmpCntrl.Height * I)
+                                ClientRect = New Rectangle(tmpCntrl.Location.X * ratio, (tmpCntrl.Location.Y - YStartPoint) * ratio, tmpCntrl.Width * ratio, tmpCntrl.Height * ratio)
                             End If
 
                             Dim SingleScale As Single
-                            SingleScale = CSng(I)
+                            SingleScale = CSng(ratio)
                             DesFont = New Font(l1.Font.Name, (l1.Font.Size * SingleScale), l1.Font.Style)
                             l1.Font = DesFont
                             l1.Left = ClientRect.Left
@@ -187,9 +187,9 @@ Partial Public Class frmMain
                             ' Uses the same mapping as for labels. The picture is scaled to fill
                             ' the mapped rectangle, so it keeps the box's proportions rather than
                             ' its own.
-                            NewRect = New RectangleF((pbPaste.Location.X - XStartPoint) * I, pbPaste.Location.Y * I, pbPaste.Width * I, pbPaste.Height * I)
+                            NewRect = New RectangleF((pbPaste.Location.X - XStartPoint) * ratio, pbPaste.Location.Y * ratio, pbPaste.Width * ratio, pbPaste.Height * ratio)
                         Else
-                            NewRect = New RectangleF(pbPaste.Location.X * I, (pbPaste.Location.Y - YStartPoint) * I, pbPaste.Width * I, pbPaste.Height * I)
+                            NewRect = New RectangleF(pbPaste.Location.X * ratio, (pbPaste.Location.Y - YStartPoint) * ratio, pbPaste.Width * ratio, pbPaste.Height * ratio)
                         End If
 
                         g3.DrawImage(bm5, NewRect)
@@ -233,9 +233,9 @@ Partial Public Class frmMain
     ''' or a bad value raises to the caller.
     ''' </summary>
     Private Sub MergeLayoutTemplate(ByVal LAYOUTPATH As String)
-        Dim I, multi As Double
+        Dim ratio, multi As Double
         Dim ImageX, ImageY, XStartPoint, YStartPoint, Controlcount As Long
-        Dim FlagSuperImpose As Boolean
+        Dim bPortrait As Boolean
 
         ' Same scale and offset calculation as MergePicOnBgImage. The orientation also picks the
         ' portrait or landscape placeholder page that becomes the canvas.
@@ -244,14 +244,14 @@ Partial Public Class frmMain
             multi = PicEnterData.BackgroundImage.Height / PicEnterData.BackgroundImage.Width
             ImageX = ImageY / multi
             XStartPoint = (PicEnterData.Width - ImageX) / 2
-            I = PicEnterData.BackgroundImage.Width / ImageX
+            ratio = PicEnterData.BackgroundImage.Width / ImageX
             m_OrigImage = System.Drawing.Image.FromFile(Application.StartupPath & "/No Image(P).jpg")
         ElseIf PicEnterData.BackgroundImage.Height <= PicEnterData.BackgroundImage.Width Then      'Landscape
             ImageX = PicEnterData.Width - 2
             multi = PicEnterData.BackgroundImage.Width / PicEnterData.BackgroundImage.Height
             ImageY = ImageX / multi
             YStartPoint = (PicEnterData.Height - ImageY) / 2
-            I = PicEnterData.BackgroundImage.Height / ImageY
+            ratio = PicEnterData.BackgroundImage.Height / ImageY
             m_OrigImage = System.Drawing.Image.FromFile(Application.StartupPath & "/No Image(LS).jpg")
         End If
 
@@ -268,9 +268,9 @@ Partial Public Class frmMain
 
                 Dim ClientRect As New Rectangle
                 If PicEnterData.BackgroundImage.Height > PicEnterData.BackgroundImage.Width Then ' if portarait
-                    ClientRect = New Rectangle((tmpCntrl.Location.X - XStartPoint) * I, tmpCntrl.Location.Y * I, tmpCntrl.Width * I, tmpCntrl.Height * I)
+                    ClientRect = New Rectangle((tmpCntrl.Location.X - XStartPoint) * ratio, tmpCntrl.Location.Y * ratio, tmpCntrl.Width * ratio, tmpCntrl.Height * ratio)
                 Else
-                    ClientRect = New Rectangle(tmpCntrl.Location.X * I, (tmpCntrl.Location.Y - YStartPoint) * I, tmpCntrl.Width * I, tmpCntrl.Height * I)
+                    ClientRect = New Rectangle(tmpCntrl.Location.X * ratio, (tmpCntrl.Location.Y - YStartPoint) * ratio, tmpCntrl.Width * ratio, tmpCntrl.Height * ratio)
                 End If
                 ' A zero-width label would make the Bitmap constructor below throw, so it is
                 ' widened to 5 pixels with blank text. This also changes the label on screen.
@@ -377,9 +377,9 @@ Partial Public Class frmMain
                         Dim NewRect As RectangleF
 
                     If PicEnterData.BackgroundImage.Height > PicEnterData.BackgroundImage.Width Then ' if portarait
-                        NewRect = New RectangleF((pbPaste.Location.X - XStartPoint) * I, pbPaste.Location.Y * I, pbPaste.Width * I, pbPaste.Height * I)
+                        NewRect = New RectangleF((pbPaste.Location.X - XStartPoint) * ratio, pbPaste.Location.Y * ratio, pbPaste.Width * ratio, pbPaste.Height * ratio)
                     Else
-                        NewRect = New RectangleF(pbPaste.Location.X * I, (pbPaste.Location.Y - YStartPoint) * I, pbPaste.Width * I, pbPaste.Height * I)
+                        NewRect = New RectangleF(pbPaste.Location.X * ratio, (pbPaste.Location.Y - YStartPoint) * ratio, pbPaste.Width * ratio, pbPaste.Height * ratio)
                     End If
 
                     g3.DrawImage(bm5, NewRect)
@@ -394,12 +394,12 @@ Partial Public Class frmMain
         Next i1
 
         ' Orientation is read from the canvas, which is the placeholder page. A square page counts
-        ' as portrait and sets FlagSuperImpose to True.
+        ' as portrait and sets bPortrait to True.
         If m_OrigImage.Width > m_OrigImage.Height Then
             m_OrigImage = MergeImages(Image.FromFile(Application.StartupPath & "/Black(L).gif"), m_OrigImage)
-            FlagSuperImpose = False
+            bPortrait = False
         Else
-            FlagSuperImpose = True
+            bPortrait = True
             m_OrigImage = MergeImages(Image.FromFile(Application.StartupPath & "/Black(P).gif"), m_OrigImage)
         End If
         m_OrigImage = MergeImages(m_OrigImage, Image.FromFile(Application.StartupPath & "/NoImage.jpg"))
@@ -408,7 +408,7 @@ Partial Public Class frmMain
         m_OrigImage.Save(Application.StartupPath & "/CurrentFlyer/Thumbnail.BMP", ImageFormat.Bmp)
 
 
-        GetThumbnail(Image.FromFile(Application.StartupPath & "/CurrentFlyer/Thumbnail.BMP"), 20, LAYOUTPATH, FlagSuperImpose)
+        GetThumbnail(Image.FromFile(Application.StartupPath & "/CurrentFlyer/Thumbnail.BMP"), 20, LAYOUTPATH, bPortrait)
     End Sub
     Private Sub btnUpload_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnUpload.Click
         ' Show opens the upload window without blocking this form.

@@ -1,7 +1,6 @@
 Imports CrystalDecisions.CrystalReports.Engine
 Imports CrystalDecisions.ReportSource
 Imports System.Drawing.Printing
-Imports FlyerCreator.frmLoadingForm
 Imports System.Management
 Imports System.Threading
 Imports CrystalDecisions.Shared
@@ -210,7 +209,7 @@ Partial Public Class frmMain
     Private strControlNames As New Collection
     Private lIndexCount As Long
     Private lCurrentIndex As Long
-    Private strCurrentLabelName As System.Windows.Forms.Label
+    Private EditedLabel As System.Windows.Forms.Label
     Public CurrentSelectedControl As System.Windows.Forms.Control
     Public ShadSelectedControl As System.Windows.Forms.Control
     ''' <summary>
