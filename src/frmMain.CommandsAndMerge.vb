@@ -297,17 +297,17 @@ Partial Public Class frmMain
                 If ctrl.Name.EndsWith("_TextShade") Or ctrl.Name.EndsWith("_TextBorder") Then
                     Continue For
                 Else
-                    Dim obj2 As Label = New Label
+                    Dim lblCopy As Label = New Label
                     Dim LblTemp As Label
                     LblTemp = ctrl
-                    obj2.Parent = PicBackImage
-                    obj2.Text = ctrl.Text
-                    obj2.Font = ctrl.Font
-                    obj2.Size = ctrl.Size
-                    obj2.BackColor = ctrl.BackColor
-                    obj2.Parent = PicEnterData
-                    obj2.ForeColor = ctrl.ForeColor
-                    obj2.TextAlign = LblTemp.TextAlign
+                    lblCopy.Parent = PicBackImage
+                    lblCopy.Text = ctrl.Text
+                    lblCopy.Font = ctrl.Font
+                    lblCopy.Size = ctrl.Size
+                    lblCopy.BackColor = ctrl.BackColor
+                    lblCopy.Parent = PicEnterData
+                    lblCopy.ForeColor = ctrl.ForeColor
+                    lblCopy.TextAlign = LblTemp.TextAlign
 
                     Dim ORect As System.Drawing.Rectangle
 
@@ -324,7 +324,7 @@ Partial Public Class frmMain
                     ' All others are rendered by the control itself. CDbl throws unless
                     ' AccessibleDescription holds a numeric string, so every label needs one.
                     If CDbl(ctrl.AccessibleDescription) <> 0 Or ctrl.Text = "" Then
-                        If obj2.Width = Nothing Then
+                        If lblCopy.Width = Nothing Then
                             ctrl.Text = "  "
                             ctrl.Width = 5
                         End If
@@ -400,7 +400,7 @@ Partial Public Class frmMain
                         ImgGrp.Dispose()
                         m_OrigImage = bmDest1
                         ' The copy label is taken off the canvas again, with what drew the text.
-                        obj2.Dispose()
+                        lblCopy.Dispose()
                         gOldGraph.Dispose()
                         bmImage.Dispose()
                         TextFont.Dispose()
@@ -413,24 +413,24 @@ Partial Public Class frmMain
                         zoom = CSng(ratio)
                         ' The font is scaled by ratio, so the control renders at image resolution
                         ' before DrawToBitmap captures it.
-                        Dim objFont As New System.Drawing.Font(obj2.Font.Name, obj2.Font.Size * zoom, obj2.Font.Style)
-                        obj2.Font = objFont
+                        Dim objFont As New System.Drawing.Font(lblCopy.Font.Name, lblCopy.Font.Size * zoom, lblCopy.Font.Style)
+                        lblCopy.Font = objFont
 
-                        obj2.Left = ORect.Left
-                        obj2.Top = ORect.Top
+                        lblCopy.Left = ORect.Left
+                        lblCopy.Top = ORect.Top
 
 
                         ' The clone must sit on a parent before it is rendered. AutoSize lets it
                         ' grow to fit the scaled font.
-                        Me.PicBackImage.Controls.Add(obj2)
-                        obj2.BringToFront()
-                        obj2.AutoSize = True
+                        Me.PicBackImage.Controls.Add(lblCopy)
+                        lblCopy.BringToFront()
+                        lblCopy.AutoSize = True
 
                         Dim bmImage, bmDest as Bitmap
                         bmImage = New Bitmap(ORect.Width, ORect.Height)
                         ' Only the label's client area is captured, into a bitmap the size of
                         ' ORect.
-                        obj2.DrawToBitmap(bmImage, obj2.ClientRectangle)
+                        lblCopy.DrawToBitmap(bmImage, lblCopy.ClientRectangle)
                         bmDest = CType(m_OrigImage, Bitmap)
 
                         Dim ImgGrp As Graphics = Graphics.FromImage(bmDest)
@@ -438,7 +438,7 @@ Partial Public Class frmMain
                         ImgGrp.DrawImage(bmImage, ORect)
                         ImgGrp.Dispose()
                         m_OrigImage = bmDest
-                        obj2.Dispose()
+                        lblCopy.Dispose()
                     End If
 
                 End If
